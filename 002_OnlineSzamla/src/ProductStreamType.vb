@@ -1,0 +1,26 @@
+''' <summary>
+''' Schema enumeration; the XML text is the member name as written, uppercase.
+''' </summary>
+<System.Serializable(), _
+ System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"), _
+ System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://schemas.nav.gov.hu/OSA/1.0/data")> _
+Public Enum ProductStreamType
+
+    BATTERY
+
+    PACKAGING
+
+    OTHER_PETROL
+
+    ELECTRONIC
+
+    TIRE
+
+    COMMERCIAL
+
+    PLASTIC
+
+    OTHER_CHEMICAL
+
+    PAPER
+End Enum

@@ -1,0 +1,20 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Xml.Serialization
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"),  _
+ System.SerializableAttribute(),  _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/annul")>  _
+Public Enum AnnulmentCodeType
+
+    '''<remarks/>
+    ERRATIC_DATA
+
+    '''<remarks/>
+    ERRATIC_INVOICE_NUMBER
+
+    '''<remarks/>
+    ERRATIC_INVOICE_ISSUE_DATE
+End Enum

@@ -1,0 +1,23 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Xml.Serialization
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"),  _
+ System.SerializableAttribute(),  _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/api")>  _
+Public Enum AnnulmentVerificationStatusType
+
+    '''<remarks/>
+    NOT_VERIFIABLE
+
+    '''<remarks/>
+    VERIFICATION_PENDING
+
+    '''<remarks/>
+    VERIFICATION_DONE
+
+    '''<remarks/>
+    VERIFICATION_REJECTED
+End Enum

@@ -1,0 +1,23 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Xml.Serialization
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"),  _
+ System.SerializableAttribute(),  _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/data")>  _
+Public Enum InvoiceAppearanceType
+
+    '''<remarks/>
+    PAPER
+
+    '''<remarks/>
+    ELECTRONIC
+
+    '''<remarks/>
+    EDI
+
+    '''<remarks/>
+    UNKNOWN
+End Enum

@@ -1,0 +1,29 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Xml.Serialization
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"),  _
+ System.SerializableAttribute(),  _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/data", IncludeInSchema:=False)>  _
+Public Enum ItemChoiceType1
+
+    '''<remarks/>
+    marginSchemeNoVat
+
+    '''<remarks/>
+    marginSchemeVat
+
+    '''<remarks/>
+    vatDomesticReverseCharge
+
+    '''<remarks/>
+    vatExemption
+
+    '''<remarks/>
+    vatOutOfScope
+
+    '''<remarks/>
+    vatPercentage
+End Enum

@@ -1,0 +1,17 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Xml.Serialization
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"),  _
+ System.SerializableAttribute(),  _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/api")>  _
+Public Enum SoftwareOperationType
+
+    '''<remarks/>
+    LOCAL_SOFTWARE
+
+    '''<remarks/>
+    ONLINE_SERVICE
+End Enum
