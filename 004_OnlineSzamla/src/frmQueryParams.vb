@@ -113,7 +113,7 @@ Public Class frmQueryParams
                 End With
                 result = check
 
-            Case Emuns.AnswerType.Button
+            Case Emuns.AnswerType.LoadFile
                 Dim buttonCell As New DataGridViewButtonCell()
                 With buttonCell
                     .ValueType = GetType(String)

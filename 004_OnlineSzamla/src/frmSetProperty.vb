@@ -1,0 +1,2 @@
+Public Class frmSetProperty
+End Class
