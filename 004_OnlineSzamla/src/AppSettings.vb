@@ -51,6 +51,7 @@ Public Class AppSettings
     Protected proxyPasswordfield As String = String.Empty
     Protected encryptproxyPasswordfield As Byte() = New Byte() {}
     Protected proxyLocalBypassfield As Boolean = False
+    Protected serviceUrlfield As String = String.Empty
 
     Public Sub New()
     End Sub
@@ -455,6 +456,16 @@ Public Class AppSettings
     End Property
 #End Region
 #Region "[--- Proxy ---]"
+    <Description("A NAV online számla szolgáltatás alapcíme (pl. https://.../invoiceService/v2/). Üresen a program beépített (éles vagy teszt) címe"), DisplayName("Szolgáltatás címe"), Category("PROXY")> _
+    Public Property serviceUrl As String
+        Get
+            Return serviceUrlfield
+        End Get
+        Set(value As String)
+            serviceUrlfield = value
+        End Set
+    End Property
+
     <Description("A kapcsolat elérése proxyn kesreztül történik?"), TypeConverter(GetType(dropdownconverter)), DisplayName("Proxy használata"), Category("PROXY")> _
     Public Property proxyUsed As Integer
         Get

@@ -89,6 +89,7 @@ Public Class Utils
                     End If
                 End If
             End If
+            If My.Settings.OnlineSzamlaSettings IsNot Nothing AndAlso Not String.IsNullOrEmpty(My.Settings.OnlineSzamlaSettings.serviceUrl) Then TECHNICAL_URL = My.Settings.OnlineSzamlaSettings.serviceUrl
             ' The confirmation appears only in test mode, only for manageInvoice and
             ' manageAnnulment, and the name check ignores case. Answering No throws inside this
             ' Try, so the caller receives a PROGRAM_ERROR error XML in e.errorresponse, not an
