@@ -21,7 +21,7 @@ Imports OnlineSzamla.SHA3
 
     Public Transaction As ManageAnnulmentResponse
     Public GeneralError As GeneralErrorResponse
-    Public GeneralExceptionError As GeneralExceptionResponse
+    Public GeneralException As GeneralExceptionResponse
 
 
     Private _response As String = String.Empty
@@ -87,7 +87,7 @@ Imports OnlineSzamla.SHA3
             If errorresponse.ToLower.Contains("<generalexception") Then
                 Dim serializer As Xml.Serialization.XmlSerializer = New XmlSerializer(GetType(GeneralExceptionResponse))
                 Using reader As TextReader = New StringReader(errorresponse)
-                    Me.GeneralExceptionError = CType(serializer.Deserialize(reader), GeneralExceptionResponse)
+                    Me.GeneralException = CType(serializer.Deserialize(reader), GeneralExceptionResponse)
                 End Using
             Else
                 Dim serializer As Xml.Serialization.XmlSerializer = New XmlSerializer(GetType(GeneralErrorResponse))

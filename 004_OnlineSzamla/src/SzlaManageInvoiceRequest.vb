@@ -7,7 +7,7 @@ Imports OnlineSzamla.SHA3
 ''' <summary>
 ''' Request that collects invoice operations, signs them, serializes itself and sends to the
 ''' "manageInvoice" endpoint. The reply is parsed into Transaction, GeneralError or
-''' GeneralExceptionError.
+''' GeneralException.
 ''' </summary>
 <System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/api"),  _
  System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://schemas.nav.gov.hu/OSA/2.0/api", ElementName:="ManageInvoiceRequest", IsNullable:=false),  _
@@ -22,7 +22,7 @@ Imports OnlineSzamla.SHA3
 
     Public Transaction As ManageInvoiceResponse
     Public GeneralError As GeneralErrorResponse
-    Public GeneralExceptionError As GeneralExceptionResponse
+    Public GeneralException As GeneralExceptionResponse
 
 
     Private _response As String = String.Empty
@@ -87,14 +87,14 @@ Imports OnlineSzamla.SHA3
 
     Private Sub SetErrorObject()
         ' Only a body containing an XML declaration is parsed. Otherwise GeneralError and
-        ' GeneralExceptionError stay Nothing.
+        ' GeneralException stay Nothing.
         If errorresponse.ToLower.Contains("<?xml") Then
             ' The match is case-insensitive on the root tag name. Any other XML body is read as
             ' GeneralErrorResponse.
             If errorresponse.ToLower.Contains("<generalexception") Then
                 Dim serializer As Xml.Serialization.XmlSerializer = New XmlSerializer(GetType(GeneralExceptionResponse))
                 Using reader As TextReader = New StringReader(errorresponse)
-                    Me.GeneralExceptionError = CType(serializer.Deserialize(reader), GeneralExceptionResponse)
+                    Me.GeneralException = CType(serializer.Deserialize(reader), GeneralExceptionResponse)
                 End Using
             Else
                 Dim serializer As Xml.Serialization.XmlSerializer = New XmlSerializer(GetType(GeneralErrorResponse))

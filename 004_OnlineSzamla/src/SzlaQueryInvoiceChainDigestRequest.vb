@@ -155,6 +155,7 @@ Public Class SzlaQueryInvoiceChainDigestRequest
             Me.queryResults = CType(info.Deserialize(reader), QueryInvoiceChainDigestResponse)
             Me.invoiceChaindigestResult = Me.queryResults.invoiceChainDigestResult
             If (Me.invoiceChaindigestResult.availablePage > 0) Then
+                Me.digestList = Me.invoiceChainElement.Select(Function(e) New InvoiceDigestType With {.invoiceNumber = e.invoiceChainDigest.invoiceNumber, .invoiceOperation = e.invoiceChainDigest.invoiceOperation, .supplierTaxNumber = e.invoiceChainDigest.supplierTaxNumber, .customerTaxNumber = e.invoiceChainDigest.customerTaxNumber, .insDate = e.invoiceChainDigest.insDate}).ToArray
             End If
         End Using
     End Sub
@@ -197,7 +198,7 @@ Public Class SzlaQueryInvoiceChainDigestRequest
             End If
             For Each digest As InvoiceDigestType In Me.digestList
                 stringBuilder.Append(digest.invoiceNumber + delimiter)
-                stringBuilder.Append([Enum].GetName(GetType(InvoiceOperationType), digest.invoiceOperation) + delimiter)
+                stringBuilder.Append([Enum].GetName(GetType(ManageInvoiceOperationType), digest.invoiceOperation) + delimiter)
                 stringBuilder.Append([Enum].GetName(GetType(InvoiceCategoryType), digest.invoiceCategory) + delimiter)
                 ' Dates and amounts use the current culture, so the text differs between machines.
                 ' A decimal separator equal to the delimiter would split an amount into two

@@ -184,11 +184,11 @@ Public Class SzlaQueryTaxpayer : Inherits QueryTaxpayerRequest : Implements NavI
             For Each address As TaxpayerAddressItemType In Me.TaxPayer.taxpayerData.taxpayerAddressList
                 If TaxPayer.taxpayerData.taxpayerName IsNot Nothing Then
                     _taxPayerData.taxpayerName = TaxPayer.taxpayerData.taxpayerName
-                    ' Parts are joined as id, county code, VAT code; for example "12345678", "02"
-                    ' and "7" give "12345678-02-7".
+                    ' Parts are joined as id, VAT code, county code; for example "12345678", "2"
+                    ' and "41" give "12345678-2-41".
                     _taxPayerData.taxPayerTaxNumber = TaxPayer.taxpayerData.taxNumberDetail.taxpayerId &
-                        "-" & TaxPayer.taxpayerData.taxNumberDetail.countyCode &
-                        "-" & TaxPayer.taxpayerData.taxNumberDetail.vatCode
+                        "-" & TaxPayer.taxpayerData.taxNumberDetail.vatCode &
+                        "-" & TaxPayer.taxpayerData.taxNumberDetail.countyCode
                 End If
 
                 If address IsNot Nothing Then
