@@ -1,0 +1,6 @@
+namespace OnlineInvoice.MainMenuDataSetTableAdapters
+{
+    public class OnlineInvoiceTableAdapter : TableAdapterBase
+    {
+    }
+}
