@@ -1,0 +1,21 @@
+// Stand-in for the vendor's library: namespaces the project's files import and use nothing from.
+namespace Cobra.Common { internal class CommonNamespace { } }
+namespace Cobra.Common.Utility { internal class UtilityNamespace { } }
+namespace Cobra.Core { internal class CoreNamespace { } }
+namespace Cobra.Command { internal class CommandNamespace { } }
+namespace Cobra.Command.Member { internal class MemberNamespace { } }
+namespace LorlaLiaLicence { internal class LicenceNamespace { } }
+namespace Lorlalia { internal class LorlaliaNamespace { } }
+namespace Lorlalia.ClicXaml { internal class ClicXamlNamespace { } }
+namespace Lorlalia.ClicXaml.Chart { internal class ChartNamespace { } }
+namespace Lorlalia.ClicXaml.Font { internal class FontNamespace { } }
+namespace Lorlalia.ClicXaml.DataSource { internal class DataSourceNamespace { } }
+namespace Lorlalia.ClicXaml.Layout { internal class LayoutNamespace { } }
+namespace Lorlalia.ClicXaml.Style { internal class StyleNamespace { } }
+namespace Lorlalia.ClicXaml.Style.Stroke { internal class StrokeNamespace { } }
+namespace Lorlalia.ClicXaml.Style.Decoration { internal class DecorationNamespace { } }
+namespace Lorlalia.ClicXaml.Util { internal class UtilNamespace { } }
+namespace KLib.ClicXaml { internal class ClicXamlNamespace { } }
+namespace LorlaliaChart { internal class LorlaliaChartNamespace { } }
+namespace LorlaliaChart.Manager { internal class ManagerNamespace { } }
+namespace Clicxoft.ChartClasses { internal class ChartClassesNamespace { } }
