@@ -41,4 +41,64 @@ namespace OnlineInvoice.OnlineInvoiceDataSetTableAdapters
                              new SqlParameter("@OnlineInvoiceId", pOnlineInvoiceId));
         }
     }
+
+    /// <summary>
+    /// A termék számlájának ÁFA-ja, és hogy felvették-e már feltöltésre (UpLoaded: a sorok száma), milyen státusszal
+    /// </summary>
+    public class CheckInvoiceTableAdapter : TableAdapterBase
+    {
+        private readonly string select;
+
+        protected CheckInvoiceTableAdapter(string pInvoiceTable)
+        {
+            select = "SELECT sz.[Afa], (SELECT COUNT(*) FROM [dbo].[OnlineInvoice] o WHERE o.[SzamlaId] = sz.[Id]) AS [UpLoaded], " +
+                     "COALESCE((SELECT o.[NavStatus] FROM [dbo].[OnlineInvoice] o WHERE o.[Id] = (SELECT MAX(l.[Id]) FROM [dbo].[OnlineInvoice] l WHERE l.[SzamlaId] = sz.[Id])), -1) AS [NavStatus], " +
+                     "0 AS [StornoDoneId] FROM [dbo].[" + pInvoiceTable + "] sz WHERE sz.[Id] = @SzamlaId";
+        }
+
+        protected int FillInvoice(System.Data.DataTable dataTable, int pSzamlaId)
+        {
+            return FillTable(dataTable, select, new SqlParameter("@SzamlaId", pSzamlaId));
+        }
+    }
+
+    public class CheckSignalInvoiceTableAdapter : CheckInvoiceTableAdapter
+    {
+        public CheckSignalInvoiceTableAdapter() : base("sg_szamla") { }
+
+        public int Fill(OnlineInvoiceDataSet.CheckSignalInvoiceDataTable dataTable, int pSzamlaId)
+        {
+            return FillInvoice(dataTable, pSzamlaId);
+        }
+    }
+
+    public class CheckMediInvoiceTableAdapter : CheckInvoiceTableAdapter
+    {
+        public CheckMediInvoiceTableAdapter() : base("MP_Szamla") { }
+
+        public int Fill(OnlineInvoiceDataSet.CheckMediInvoiceDataTable dataTable, int pSzamlaId)
+        {
+            return FillInvoice(dataTable, pSzamlaId);
+        }
+    }
+
+    public class CheckKhalasInvoiceTableAdapter : CheckInvoiceTableAdapter
+    {
+        public CheckKhalasInvoiceTableAdapter() : base("KH_Szamla") { }
+
+        public int Fill(OnlineInvoiceDataSet.CheckKhalasInvoiceDataTable dataTable, int pSzamlaId)
+        {
+            return FillInvoice(dataTable, pSzamlaId);
+        }
+    }
+
+    public class CheckLorlaliaInvoiceTableAdapter : CheckInvoiceTableAdapter
+    {
+        public CheckLorlaliaInvoiceTableAdapter() : base("CX_Szamla") { }
+
+        public int Fill(OnlineInvoiceDataSet.CheckLorlaliaInvoiceDataTable dataTable, int pSzamlaId)
+        {
+            return FillInvoice(dataTable, pSzamlaId);
+        }
+    }
 }
