@@ -1,0 +1,52 @@
+using System.Data.SqlClient;
+
+namespace OnlineInvoice.DraderelManagerDataSetTableAdapters
+{
+    public partial class SzamlaFejTableAdapter : TableAdapterBase
+    {
+        public int Fill(DraderelManagerDataSet.SzamlaFejDataTable pTable, int pSzamlaId)
+        {
+            return FillTable(pTable, "SELECT s.Bankszamla, v.Adoszam, s.Szamlaszam, s.Kiallitva, s.Teljesitve, s.Fizhi, s.Netto, s.Afa, s.Brutto, " +
+                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam FROM KH_Szamla s JOIN KH_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
+                             new SqlParameter("@SzamlaId", pSzamlaId));
+        }
+    }
+
+    public partial class SzamlaTetelTableAdapter : TableAdapterBase
+    {
+        public int Fill(DraderelManagerDataSet.SzamlaTetelDataTable pTable, int pSzamlaId)
+        {
+            return FillTable(pTable, "SELECT SzjSzam, SzJ, Megnevezes, Mennyiseg, Megys, Egysegar, Netto, Afakulcs, Afa, Brutto FROM KH_SzamlaTetel WHERE SzamlaId = @SzamlaId ORDER BY Id",
+                             new SqlParameter("@SzamlaId", pSzamlaId));
+        }
+    }
+
+    public partial class SzamlaVevoTableAdapter : TableAdapterBase
+    {
+        public int Fill(DraderelManagerDataSet.SzamlaVevoDataTable pTable, int pSzamlaId)
+        {
+            return FillTable(pTable, "SELECT p.Nev, p.Irszam, p.Varos, p.Kozterulet, p.KozteruletJelleg, p.Hazszam, p.Epulet, p.Lepcsohaz, p.Emelet, p.Ajto " +
+                                     "FROM KH_Szamla s JOIN KH_Partner p ON p.Id = s.VevoId WHERE s.Id = @SzamlaId",
+                             new SqlParameter("@SzamlaId", pSzamlaId));
+        }
+    }
+
+    public partial class SzamlaSzallitoTableAdapter : TableAdapterBase
+    {
+        public int Fill(DraderelManagerDataSet.SzamlaSzallitoDataTable pTable, int pSzamlaId)
+        {
+            return FillTable(pTable, "SELECT p.Adoszam, p.Nev, p.Irszam, p.Varos, p.Kozterulet, p.KozteruletJelleg, p.Hazszam, p.Epulet, p.Lepcsohaz, p.Emelet, p.Ajto " +
+                                     "FROM KH_Szamla s JOIN KH_Partner p ON p.Id = s.SzallitoId WHERE s.Id = @SzamlaId",
+                             new SqlParameter("@SzamlaId", pSzamlaId));
+        }
+    }
+
+    public partial class SzamlaAfaTableAdapter : TableAdapterBase
+    {
+        public int Fill(DraderelManagerDataSet.SzamlaAfaDataTable pTable, int pSzamlaId)
+        {
+            return FillTable(pTable, "SELECT Afakulcs, Netto, Afa FROM KH_SzamlaAfa WHERE SzamlaId = @SzamlaId ORDER BY Id",
+                             new SqlParameter("@SzamlaId", pSzamlaId));
+        }
+    }
+}
