@@ -124,6 +124,7 @@ namespace FamilyBudget
 
 
                     crow = DataManager.LoadColumnLogRow(mId);
+                    columnLogBindingSource.Position = columnLogBindingSource.Find("Id", mId);
 
                     dateEdit.Value = crow.Date;
                     // The saved row fills only one of the two amounts, so their sum is the entry's

@@ -40,7 +40,7 @@ namespace FamilyBudget
         SettingDataSet _table = new SettingDataSet();
         SettingDataSet.SettingsRow r = null;
         string _fileName = CurrentDataPath + "\\Settings.xml";
-        string _date = DateTime.Today.ToShortDateString();
+        string _date = DateTime.Today.ToString("yyyy.MM.dd", System.Globalization.CultureInfo.InvariantCulture);
 
         _table.Settings.Clear();
 
@@ -63,11 +63,8 @@ namespace FamilyBudget
 
                     if (r.IsLicenceIdNull())
                     {
-                        // The number is built from the short-date string by fixed character
-                        // positions (0–3, 5–6, 8–9) and then multiplied by 5. This only parses
-                        // when the current culture's short date begins with a four-digit year and
-                        // uses one-character separators. Otherwise Convert throws, and the catch
-                        // below swallows the error.
+                        // The number is built from the yyyy.MM.dd date text by fixed character
+                        // positions (0–3, 5–6, 8–9) and then multiplied by 5.
                         r.LicenceId = Convert.ToDouble(_date.Substring(0, 4) + _date.Substring(5, 2) + _date.Substring(8, 2)) * 5;
                     }
 

@@ -136,6 +136,7 @@ namespace FamilyBudget
                 Browser.Rows[i].Cells[this.engagementColumn.Index].Value = string.Empty;
                 Browser.Rows[i].Cells[this.subColumnColumn.Index].Value = string.Empty;
                 Browser.Rows[i].Cells[this.expectedColumn.Index].Value = string.Empty;
+                Browser.Rows[i].Cells[this.photosPathColumn.Index].Value = string.Empty;
             }
             // The number of Column files fixes the row count; other kinds beyond that count are
             // ignored.
@@ -176,6 +177,13 @@ namespace FamilyBudget
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
                 Browser.Rows[i].Cells[this.subColumnColumn.Index].Value = files[i];
+
+            files = null;
+            files = Directory.GetFiles(mBackupPath,"PhotosPath*.xml");
+            max = files.Length;
+            if (max > dateMax) max = dateMax;
+            for (int i = 0; i < max; i++)
+                Browser.Rows[i].Cells[this.photosPathColumn.Index].Value = files[i];
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"Expected*.xml");
