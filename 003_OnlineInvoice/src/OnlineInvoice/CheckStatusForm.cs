@@ -478,7 +478,8 @@ namespace OnlineInvoice
                                                                      uploadedBrowser.CurrentRow.Cells[vevöColumn.Index].Value.ToString(),             // nev,
                                                                      Connection,
                                                                      uploadedBrowser.CurrentRow.Cells[adoszamCoilumn.Index].Value.ToString(), //A vevő adószáma
-                                                                     out response);
+                                                                     out response,
+                                                                     (int)((DataRowView)uploadedBrowser.CurrentRow.DataBoundItem)["InvoiceXmlType"]);
                 // Both grids are refilled after a successful start, so the invoice leaves the
                 // unloaded list and appears among the sent records.
                 if (result == 0)

@@ -434,7 +434,7 @@ namespace OnlineInvoice
                         olitrow.RequestId = requestId;
                         olitrow.StatusLog = message;
                         olitrow.ErrorCode = errorCode;
-                        olitrow.ResponseXml = tokenresponcexml;
+                        olitrow.PesponseXml = tokenresponcexml;
                         this.onlineInvoiceDataSet.OnlineInvoiceItem.AddOnlineInvoiceItemRow(olitrow);
                         onlineInvoiceItemTableAdapter.Update(this.onlineInvoiceDataSet.OnlineInvoiceItem);
                     }
