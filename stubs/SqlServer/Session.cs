@@ -5,7 +5,6 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Net.Sockets;
-using System.Numerics;
 using System.Text;
 using Microsoft.Data.Sqlite;
 using SQLitePCL;
@@ -47,15 +46,24 @@ namespace SqlServer
                         TdsWriter w = new TdsWriter();
                         if ((status & 0x08) != 0 && raw.sqlite3_get_autocommit(mConnection.Handle) == 0)
                             Exec("ROLLBACK");
-                        switch (type)
+                        try
                         {
-                            case 18: PreLogin(w); break;
-                            case 16: if (!Login(data, w)) { w.Send(mStream, mPacketSize); return; } break;
-                            case 1: Batch(Encoding.Unicode.GetString(data, SkipHeaders(data), data.Length - SkipHeaders(data)), null, w, false); break;
-                            case 3: Rpc(data, w); break;
-                            case 14: TransactionRequest(data, w); break;
-                            case 6: w.Done(0xFD, 0x20, 0, 0); break;
-                            default: w.Error(40000, "Unsupported TDS message " + type); w.Done(0xFD, 0x02, 0, 0); break;
+                            switch (type)
+                            {
+                                case 18: PreLogin(w); break;
+                                case 16: if (!Login(data, w)) { w.Send(mStream, mPacketSize); return; } break;
+                                case 1: Batch(Encoding.Unicode.GetString(data, SkipHeaders(data), data.Length - SkipHeaders(data)), null, w, false); break;
+                                case 3: Rpc(data, w); break;
+                                case 14: TransactionRequest(data, w); break;
+                                case 6: w.Done(0xFD, 0x20, 0, 0); break;
+                                default: throw new InvalidDataException("Unsupported TDS message " + type);
+                            }
+                        }
+                        catch (Exception ex) when (ex is not IOException)
+                        {
+                            w = new TdsWriter();
+                            w.Error(50000, ex.Message);
+                            w.Done(0xFD, 0x02, 0, 0);
                         }
                         w.Send(mStream, mPacketSize);
                     }
@@ -117,33 +125,25 @@ namespace SqlServer
         {
             int request = BitConverter.ToUInt16(data, SkipHeaders(data));
             byte[] descriptor = BitConverter.GetBytes(mTransaction);
-            try
+            switch (request)
             {
-                switch (request)
-                {
-                    case 5:
-                        Exec("BEGIN");
-                        mTransaction++;
-                        w.EnvChange(8, BitConverter.GetBytes(mTransaction), new byte[0]);
-                        break;
-                    case 7:
-                        Exec("COMMIT");
-                        w.EnvChange(9, new byte[0], descriptor);
-                        break;
-                    case 8:
-                        Exec("ROLLBACK");
-                        w.EnvChange(10, new byte[0], descriptor);
-                        break;
-                    default:
-                        throw new InvalidOperationException("Unsupported transaction request " + request);
-                }
-                w.Done(0xFD, 0, 0, 0);
+                case 5:
+                    Exec("BEGIN");
+                    mTransaction++;
+                    w.EnvChange(8, BitConverter.GetBytes(mTransaction), new byte[0]);
+                    break;
+                case 7:
+                    Exec("COMMIT");
+                    w.EnvChange(9, new byte[0], descriptor);
+                    break;
+                case 8:
+                    Exec("ROLLBACK");
+                    w.EnvChange(10, new byte[0], descriptor);
+                    break;
+                default:
+                    throw new InvalidDataException("Unsupported transaction request " + request);
             }
-            catch (Exception ex)
-            {
-                w.Error(3902, ex.Message);
-                w.Done(0xFD, 0x02, 0, 0);
-            }
+            w.Done(0xFD, 0, 0, 0);
         }
 
         private void Exec(string sql)
@@ -176,13 +176,9 @@ namespace SqlServer
                 pos += 1 + 2 * data[pos] + 1;
                 parameters.Add(new KeyValuePair<string, object>(param, Parameters.Read(data, ref pos)));
             }
-            if (!name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) || parameters.Count == 0)
-            {
-                w.Error(2812, "Could not find stored procedure '" + name + "'.");
-                w.Done(0xFE, 0x02, 0, 0);
-                return;
-            }
-            Batch((string)parameters[0].Value, parameters.GetRange(Math.Min(2, parameters.Count), parameters.Count - Math.Min(2, parameters.Count)), w, true);
+            if (!name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) || parameters.Count < 2)
+                throw new InvalidDataException("Could not find stored procedure '" + name + "'.");
+            Batch((string)parameters[0].Value, parameters.GetRange(2, parameters.Count - 2), w, true);
         }
 
         private void Batch(string sql, List<KeyValuePair<string, object>> parameters, TdsWriter w, bool rpc)
@@ -198,7 +194,9 @@ namespace SqlServer
                 }
                 try
                 {
-                    Statement(Sql.Rewrite(statement), parameters, w, doneToken);
+                    TdsWriter result = new TdsWriter();
+                    Statement(Sql.Rewrite(statement), parameters, result, doneToken);
+                    w.Bytes(result.ToArray());
                 }
                 catch (Exception ex)
                 {
