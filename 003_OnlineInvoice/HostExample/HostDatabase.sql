@@ -1,7 +1,8 @@
 -- The host products' own tables (invoice head, lines, VAT summary, partners) with a few example
 -- invoices. Head and partner ids are given per product (SG 1xx, MP 2xx, KH 3xx, CX 4xx) so that
 -- the module's OnlineInvoice.SzamlaId stays unambiguous with all four products in one database.
--- Tipus/tipus/TypeId: 0 normal, 1 modify, 2 storno. VAT limit of the examples: 100 (x1000 HUF).
+-- Tipus/tipus/TypeId: 0 normal, 1 modify, 2 storno. The examples suit a VAT limit of 100 (x1000 HUF)
+-- and a MonitoringStartDate before March 2025.
 
 -- SG: Signalmik
 CREATE TABLE sg_partner (
@@ -243,42 +244,42 @@ CREATE TABLE CX_SzamlaAfa (
     Afa DECIMAL(18,2) NOT NULL
 );
 
--- Partners: x01 the seller (the taxpayer of the settings), x02-x04 buyers with tax numbers the
--- service knows, x05 a buyer with a tax number it does not know, x06 a private buyer.
+-- Partners: x01 the seller (the taxpayer of the settings), x02 a buyer the service knows, x03-x05
+-- buyers with tax numbers it does not know, x06 a private buyer (no tax number).
 INSERT INTO sg_partner (id, nev, adoszam, cim, irszam, varos, kozterulet, kozteruletjelleg, hazsam, epulet, lepcsohaz, emelet, ajto) VALUES
-(101, 'Minta Szolgáltató Kft.', '12345676-2-41', '1117 Budapest, Irinyi József utca 4.', '1117', 'Budapest', 'Irinyi József', 'utca', '4', NULL, NULL, NULL, NULL),
-(102, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
-(103, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3.', '3300', 'Eger', 'Dobó', 'tér', '3', NULL, NULL, NULL, NULL),
-(104, 'Citrom Bt.', '31415929-1-13', '2000 Szentendre, Fő tér 8.', '2000', 'Szentendre', 'Fő', 'tér', '8', 'B', '1', NULL, NULL),
+(101, 'Minta Szolgáltató Kft.', '12345678-2-41', '1051 Budapest, Fő utca 1.', '1051', 'Budapest', 'Fő', 'utca', '1', NULL, NULL, NULL, NULL),
+(102, 'Vevő Bt.', '87654321-2-13', '2000 Szentendre, Duna korzó 12.', '2000', 'Szentendre', 'Duna', 'korzó', '12', NULL, NULL, NULL, NULL),
+(103, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
+(104, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3. B ép. 1. lh.', '3300', 'Eger', 'Dobó', 'tér', '3', 'B', '1', NULL, NULL),
 (105, 'Delta Szerviz Kft.', '27182810-2-43', '1119 Budapest, Fehérvári út 80.', '1119', 'Budapest', 'Fehérvári', 'út', '80', NULL, NULL, NULL, NULL),
 (106, 'Kovács János', NULL, '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
 
 INSERT INTO MP_Partner (Id, Nev, Adoszam, Cim, Irszam, Varos, Kozterulet, KozteruletJelleg, Hazsam, Epulet, Lepcsohaz, Emelet, Ajto) VALUES
-(201, 'Minta Szolgáltató Kft.', '12345676-2-41', '1117 Budapest, Irinyi József utca 4.', '1117', 'Budapest', 'Irinyi József', 'utca', '4', NULL, NULL, NULL, NULL),
-(202, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
-(203, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3.', '3300', 'Eger', 'Dobó', 'tér', '3', NULL, NULL, NULL, NULL),
-(204, 'Citrom Bt.', '31415929-1-13', '2000 Szentendre, Fő tér 8.', '2000', 'Szentendre', 'Fő', 'tér', '8', 'B', '1', NULL, NULL),
+(201, 'Minta Szolgáltató Kft.', '12345678-2-41', '1051 Budapest, Fő utca 1.', '1051', 'Budapest', 'Fő', 'utca', '1', NULL, NULL, NULL, NULL),
+(202, 'Vevő Bt.', '87654321-2-13', '2000 Szentendre, Duna korzó 12.', '2000', 'Szentendre', 'Duna', 'korzó', '12', NULL, NULL, NULL, NULL),
+(203, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
+(204, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3. B ép. 1. lh.', '3300', 'Eger', 'Dobó', 'tér', '3', 'B', '1', NULL, NULL),
 (205, 'Delta Szerviz Kft.', '27182810-2-43', '1119 Budapest, Fehérvári út 80.', '1119', 'Budapest', 'Fehérvári', 'út', '80', NULL, NULL, NULL, NULL),
 (206, 'Kovács János', NULL, '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
 
 INSERT INTO KH_Partner (Id, Nev, Adoszam, Cim, Irszam, Varos, Kozterulet, KozteruletJelleg, Hazszam, Epulet, Lepcsohaz, Emelet, Ajto) VALUES
-(301, 'Minta Szolgáltató Kft.', '12345676-2-41', '1117 Budapest, Irinyi József utca 4.', '1117', 'Budapest', 'Irinyi József', 'utca', '4', NULL, NULL, NULL, NULL),
-(302, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
-(303, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3.', '3300', 'Eger', 'Dobó', 'tér', '3', NULL, NULL, NULL, NULL),
-(304, 'Citrom Bt.', '31415929-1-13', '2000 Szentendre, Fő tér 8.', '2000', 'Szentendre', 'Fő', 'tér', '8', 'B', '1', NULL, NULL),
+(301, 'Minta Szolgáltató Kft.', '12345678-2-41', '1051 Budapest, Fő utca 1.', '1051', 'Budapest', 'Fő', 'utca', '1', NULL, NULL, NULL, NULL),
+(302, 'Vevő Bt.', '87654321-2-13', '2000 Szentendre, Duna korzó 12.', '2000', 'Szentendre', 'Duna', 'korzó', '12', NULL, NULL, NULL, NULL),
+(303, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
+(304, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3. B ép. 1. lh.', '3300', 'Eger', 'Dobó', 'tér', '3', 'B', '1', NULL, NULL),
 (305, 'Delta Szerviz Kft.', '27182810-2-43', '1119 Budapest, Fehérvári út 80.', '1119', 'Budapest', 'Fehérvári', 'út', '80', NULL, NULL, NULL, NULL),
 (306, 'Kovács János', NULL, '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
 
 INSERT INTO CX_Partner (Id, Nev, Adoszam, Cim, Irszam, Varos, Kozterulet, KozteruletJelleg, Hazszam, Epulet, Lepcsohaz, Emelet, Ajto) VALUES
-(401, 'Minta Szolgáltató Kft.', '12345676-2-41', '1117 Budapest, Irinyi József utca 4.', '1117', 'Budapest', 'Irinyi József', 'utca', '4', NULL, NULL, NULL, NULL),
-(402, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
-(403, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3.', '3300', 'Eger', 'Dobó', 'tér', '3', NULL, NULL, NULL, NULL),
-(404, 'Citrom Bt.', '31415929-1-13', '2000 Szentendre, Fő tér 8.', '2000', 'Szentendre', 'Fő', 'tér', '8', 'B', '1', NULL, NULL),
+(401, 'Minta Szolgáltató Kft.', '12345678-2-41', '1051 Budapest, Fő utca 1.', '1051', 'Budapest', 'Fő', 'utca', '1', NULL, NULL, NULL, NULL),
+(402, 'Vevő Bt.', '87654321-2-13', '2000 Szentendre, Duna korzó 12.', '2000', 'Szentendre', 'Duna', 'korzó', '12', NULL, NULL, NULL, NULL),
+(403, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
+(404, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3. B ép. 1. lh.', '3300', 'Eger', 'Dobó', 'tér', '3', 'B', '1', NULL, NULL),
 (405, 'Delta Szerviz Kft.', '27182810-2-43', '1119 Budapest, Fehérvári út 80.', '1119', 'Budapest', 'Fehérvári', 'út', '80', NULL, NULL, NULL, NULL),
 (406, 'Kovács János', NULL, '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
 
 -- Invoices: x01 over the VAT limit, x02 under it, x03 over it to a buyer the service does not
--- know, x04 the storno of x01, x05 over it to a private buyer (no tax number).
+-- know, x04 the storno of x01, x05 over it to a private buyer.
 INSERT INTO sg_szamla (id, AvatarId, szamlaszam, tipus, vevoid, szallitoid, bankszla, kiallitva, teljesitve, fizhi, netto, afa, brutto, eredetiszamlaszam, OnlineInvoiveId, eredetitetelszam) VALUES
 (101, 1, 'SG-2025/0001', 0, 102, 101, '11700024-20012345-00000000', '2025-03-03 00:00:00', '2025-03-03 00:00:00', '2025-03-11 00:00:00', 1000000, 204000, 1204000, NULL, NULL, 0),
 (102, 1, 'SG-2025/0002', 0, 103, 101, NULL, '2025-03-04 00:00:00', '2025-03-04 00:00:00', '2025-03-12 00:00:00', 100000, 27000, 127000, NULL, NULL, 0),
