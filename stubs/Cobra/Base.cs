@@ -153,7 +153,8 @@ namespace Cobra.Base
 
     /// <summary>
     /// Panels shared by the dialogs and browsers: DataPanel fills the window above FunctionPanel,
-    /// whose right side holds ButtonsPanel with the buttons.
+    /// whose right side holds ButtonsPanel with the buttons. FilterPanel (above FunctionPanel)
+    /// and SelectPanel (at the top) are the browser's.
     /// </summary>
     public class PanelForm : Form
     {
@@ -172,7 +173,7 @@ namespace Cobra.Base
             FunctionSeparatorPanel.Height = 1;
             FunctionSeparatorPanel.BackColor = SystemColors.ControlDark;
             ButtonsPanel = NewPanel("ButtonsPanel", DockStyle.Right);
-            ButtonsPanel.Width = 190;
+            ButtonsPanel.Width = 187;
             DataPanel = NewPanel("DataPanel", DockStyle.Fill);
             FunctionPanel.Controls.Add(ButtonsPanel);
             FunctionPanel.Controls.Add(FunctionSeparatorPanel);
@@ -244,7 +245,7 @@ namespace Cobra.Base
 
         private void OkBtn_Click(object sender, EventArgs e)
         {
-            if (!Validate()) return;
+            if (!ValidateChildren()) return;
             try
             {
                 OnPreValidate();
@@ -296,11 +297,16 @@ namespace Cobra.Base
 
         public BrowserBase()
         {
-            FilterPanel = NewPanel("FilterPanel", DockStyle.Top);
+            FilterPanel = NewPanel("FilterPanel", DockStyle.Bottom);
+            FilterPanel.Height = 1;
             SelectPanel = NewPanel("SelectPanel", DockStyle.Top);
+            SelectPanel.Height = 1;
             MainPanel.Controls.Add(FilterPanel);
             MainPanel.Controls.Add(SelectPanel);
-            MainPanel.Controls.SetChildIndex(DataPanel, 0);
+            // Docking runs from the last child to the first: FunctionPanel and FilterPanel at the
+            // bottom, SelectPanel at the top, DataPanel fills the rest.
+            MainPanel.Controls.SetChildIndex(SelectPanel, 1);
+            MainPanel.Controls.SetChildIndex(FunctionPanel, 3);
             OkBtn = AddButton("OK", 1, OkBtn_Click);
             CloseBtn = AddButton("Bezár", 2, CloseBtn_Click);
             InfoLabel = new System.Windows.Forms.Label();
@@ -340,6 +346,7 @@ namespace Cobra.Base
                 mInfoGrid.CurrentCellChanged += InfoGrid_Changed;
                 mInfoGrid.RowsAdded += InfoGrid_Changed;
                 mInfoGrid.RowsRemoved += InfoGrid_Changed;
+                InfoGrid_Changed(mInfoGrid, EventArgs.Empty);
             }
             base.OnLoad(e);
         }

@@ -2,6 +2,7 @@
 using System;
 using System.Configuration;
 using System.IO;
+using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 
@@ -34,7 +35,7 @@ namespace Cobra.Context
     }
 
     /// <summary>
-    /// Shows the program's splash (the SplashBase class in the main form's assembly), then the
+    /// Shows the program's splash (the SplashBase class in the program's assembly), then the
     /// main form once the splash is ready; the loop ends when the main form closes.
     /// </summary>
     public class CApplicationContext : ApplicationContext
@@ -47,7 +48,7 @@ namespace Cobra.Context
         {
             mMainForm = mainForm;
             Type splashType = null;
-            foreach (Type type in mainForm.GetType().Assembly.GetTypes())
+            foreach (Type type in (Assembly.GetEntryAssembly() ?? mainForm.GetType().Assembly).GetTypes())
             {
                 if (type.IsSubclassOf(typeof(SplashBase)) && !type.IsAbstract) splashType = type;
             }
