@@ -245,7 +245,11 @@ namespace Cobra.Base
 
         private void OkBtn_Click(object sender, EventArgs e)
         {
-            if (!ValidateChildren()) return;
+            if (!ValidateChildren())
+            {
+                CMessageBox.Warning(this, "Hibás adat: egy mező értéke nem értelmezhető.");
+                return;
+            }
             try
             {
                 OnPreValidate();
