@@ -120,13 +120,17 @@ Public Class InvoiceData
     End Sub
 
     Public Function CreateAnnulXML(ByVal ds As DataSet) As String
-        Dim annl As New InvoiceAnnulmentType
+        Dim annl As New InvoiceAnnulment
         annl.annulmentCode = AnnulmentCodeType.ERRATIC_DATA
         annl.annulmentReference = ds.Tables(0).Rows(0).Item("csorszam")
         annl.annulmentTimestamp = OnlineSzamla.Utils.utcDate.ToString("s") + ".000Z"
         annl.annulmentReason = "Technikai hiba XML generálásnál"
 
-        Return Me.GenXML
+        Dim serializer As New XmlSerializer(GetType(InvoiceAnnulment))
+        Using writer As StringWriter = New StringWriterWithEncoding(System.Text.Encoding.UTF8)
+            serializer.Serialize(writer, annl)
+            Return writer.ToString
+        End Using
     End Function
 
 
