@@ -8,6 +8,8 @@ Public Class MailTests
     Public Sub SendDeliversMessageWithAttachmentToTheSmtpServer()
         Dim mailbox = Path.Combine(Environment.GetEnvironmentVariable("SMTP_MAILBOX"), "new")
         Assert.True(Directory.Exists(mailbox))
+        Using smtpServer As New Net.Sockets.TcpClient("127.0.0.1", 8025)
+        End Using
         Dim subject = "Szamla " & Guid.NewGuid().ToString()
         Dim settings As New AppSettings With {.mailFrom = "szamla@minta.hu", .mailTo = "konyvelo@minta.hu", .mailSubject = subject,
             .mailBody = "Csatolva a szamla.", .smtpHost = "127.0.0.1", .smtpPort = "8025"}
