@@ -297,20 +297,34 @@ namespace Cobra.Custom
         private void newBtn_Click(object sender, EventArgs e)
         {
             if (DataGrid == null || !DataGrid.AllowUserToAddRows) return;
+            BindingSource source = DataGrid.DataSource as BindingSource;
+            int index;
+            if (source != null)
+            {
+                source.AddNew();
+                index = source.Position = source.Count - 1;
+            }
+            else if (DataGrid.DataSource == null)
+                index = DataGrid.Rows.Add();
+            else
+                return;
             foreach (DataGridViewColumn column in DataGrid.Columns)
             {
                 if (!column.Visible || column.ReadOnly) continue;
-                DataGrid.Focus();
-                DataGrid.CurrentCell = DataGrid.Rows[DataGrid.NewRowIndex].Cells[column.Index];
-                DataGrid.BeginEdit(true);
-                return;
+                DataGrid.CurrentCell = DataGrid.Rows[index].Cells[column.Index];
+                break;
             }
+            DataGrid.Focus();
         }
 
         private void deleteBtn_Click(object sender, EventArgs e)
         {
             if (DataGrid == null || DataGrid.CurrentRow == null || DataGrid.CurrentRow.IsNewRow) return;
-            DataGrid.Rows.Remove(DataGrid.CurrentRow);
+            BindingSource source = DataGrid.DataSource as BindingSource;
+            if (source != null)
+                source.RemoveAt(DataGrid.CurrentRow.Index);
+            else
+                DataGrid.Rows.Remove(DataGrid.CurrentRow);
         }
 
         public void BeginInit()
