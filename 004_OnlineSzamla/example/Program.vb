@@ -1,5 +1,9 @@
 Module Program
 
+    Private Const SettingsTableSql As String = "CREATE TABLE OnlineSzamlaSettings (navonlineparam xml NOT NULL)"
+    Private Const SettingsLoadSql As String = "SELECT navonlineparam FROM OnlineSzamlaSettings"
+    Private Const SettingsSaveSql As String = "DELETE FROM OnlineSzamlaSettings; INSERT INTO OnlineSzamlaSettings (navonlineparam) VALUES (@navonlineparam)"
+
     Function Main(ByVal args As String()) As Integer
         If args.Length = 0 Then
             Console.WriteLine("Használat: OnlineSzamlaExample <parancs> [paraméterek]")
@@ -13,6 +17,17 @@ Module Program
             Console.WriteLine("  digest <kiállítás ettől> <eddig>   (pl. 2020-01-15)")
             Console.WriteLine("  chain <számlaszám> <adószám>")
             Console.WriteLine("  taxpayer <adószám>")
+            Console.WriteLine("  settings [<SQL kapcsolat>]         (beállítások ablak; a Mentés gomb menti)")
+            Console.WriteLine("  settingsdb <SQL kapcsolat>         (az OnlineSzamlaSettings tábla létrehozása)")
+            Console.WriteLine("  viewer [<szótár.xml>]")
+            Console.WriteLine("  file <fájl.xml|txt>")
+            Console.WriteLine("  text <szöveg>")
+            Console.WriteLine("  xmltext <fájl.xml>")
+            Console.WriteLine("  queryparams")
+            Console.WriteLine("  validate <fájl.xml>|- [<séma.xsd>]  (- : az XML a bemenetről; séma nélkül a testXSDpath beállítás)")
+            Console.WriteLine("  mail [<melléklet> ...]")
+            Console.WriteLine("  invoicexml <szótár.xml> <számla.xml> [CREATE|MODIFY|STORNO]")
+            Console.WriteLine("  annulxml <számla.xml>")
             Return 1
         End If
 
@@ -99,6 +114,55 @@ Module Program
                 request.Send(request.GenXML())
                 If request.TaxPayer Is Nothing Then Return WriteError(request)
                 Console.WriteLine(request.getTayPayerDatasDelimited())
+            Case "settings"
+                If args.Length > 1 Then
+                    Utils.Initparams(args(1), SettingsLoadSql)
+                    Utils.Settings(Nothing, args(1), {SettingsLoadSql, SettingsSaveSql})
+                Else
+                    Utils.Settings(Nothing)
+                End If
+            Case "settingsdb"
+                Using conn As New SqlClient.SqlConnection(args(1)), command As New SqlClient.SqlCommand(SettingsTableSql, conn)
+                    conn.Open()
+                    command.ExecuteNonQuery()
+                End Using
+            Case "viewer"
+                Utils.ShowViewer(If(args.Length > 1, args(1), ""))
+            Case "file"
+                Utils.FileViewer(args(1))
+            Case "text"
+                Utils.StringViewer(args(1))
+            Case "xmltext"
+                Utils.XMLStringViewer(IO.File.ReadAllText(args(1)))
+            Case "queryparams"
+                Dim form As New frmQueryParams
+                If form.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return 1
+                Console.WriteLine("simpleQuery: " & form.simpleQuery)
+                For Each item As Param In form.RetParams
+                    Console.WriteLine(item.XMLname & " = " & item.Value)
+                Next
+            Case "validate"
+                Dim xsd As String = If(args.Length > 2, args(2), Utils.XSDFilePath)
+                If args(1) = "-" Then
+                    Console.WriteLine(Utils.XsdXmlStringSchemaValidate(Console.In.ReadToEnd(), xsd))
+                Else
+                    Console.WriteLine(Utils.XsdXmlSchemaValidate(args(1), xsd))
+                End If
+            Case "mail"
+                Dim mail As New SMTPEmail(True)
+                mail.AddAttachments(args.Skip(1).ToList())
+                mail.Send()
+            Case "invoicexml"
+                Dim operation As ManageInvoiceOperationType = If(args.Length > 3, [Enum].Parse(GetType(ManageInvoiceOperationType), args(3).ToUpper()), ManageInvoiceOperationType.CREATE)
+                Dim invoice As New InvoiceData(operation)
+                invoice.LoadInvoiceDictionary(args(1))
+                Dim ds As New DataSet
+                ds.ReadXml(args(2))
+                Console.WriteLine(invoice.CreateInvoiceXML(ds, operation))
+            Case "annulxml"
+                Dim ds As New DataSet
+                ds.ReadXml(args(1))
+                Console.WriteLine(New InvoiceData().CreateAnnulXML(ds))
             Case Else
                 Console.WriteLine("Ismeretlen parancs: " & args(0))
                 Return 1
