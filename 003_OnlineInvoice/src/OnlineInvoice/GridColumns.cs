@@ -13,7 +13,6 @@ namespace OnlineInvoice
         public NavStatusColumnColumn()
         {
             CellTemplate = new NavStatusColumnCell();
-            DefaultCellStyle.NullValue = null;
         }
     }
 
@@ -22,10 +21,11 @@ namespace OnlineInvoice
         private static readonly Bitmap doneImage = Dot(Color.ForestGreen);
         private static readonly Bitmap waitImage = Dot(Color.Gold);
         private static readonly Bitmap errorImage = Dot(Color.Firebrick);
+        private static readonly Bitmap noImage = new Bitmap(1, 1);
 
         protected override object GetFormattedValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
         {
-            if (!(value is int)) return null;
+            if (!(value is int)) return noImage;
             switch ((int)value)
             {
                 case (int)NavStatus.DONE:

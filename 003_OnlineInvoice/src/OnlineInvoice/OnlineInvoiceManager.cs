@@ -22,7 +22,7 @@ namespace OnlineInvoice
         private OnlineInvoiceDataSet.OnlineInvoiceRow olirow = null;
         private OnlineInvoiceDataSet.OnlineInvoiceItemRow olitrow = null;
         private SettingsValue settingsValue = new SettingsValue();
-        private OnlineSzamla.AppSettings xsettings = new OnlineSzamla.AppSettings();
+        private OnlineSzamla.AppSettings xsettings = new OnlineSzamla.AppSettings().Load();
         private bool isFromCheckStatusForm = false;
 
         public bool IsFromCheckStatusForm
