@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 
 namespace OnlineInvoice
@@ -19,28 +20,25 @@ namespace OnlineInvoice
         public int Id { get { return id; } }
         public string Name { get { return name; } }
 
+        /// <summary>
+        /// A NAV státusz nevei (RECEIVED, PROCESSING, ...)
+        /// </summary>
         public static List<OnlineStatus> NavNames
         {
-            get
-            {
-                return new List<OnlineStatus> { new OnlineStatus(NavStatus.RECEIVED, "RECEIVED"),
-                                                 new OnlineStatus(NavStatus.PROCESSING, "PROCESSING"),
-                                                 new OnlineStatus(NavStatus.DONE, "DONE"),
-                                                 new OnlineStatus(NavStatus.ABORTED, "ABORTED"),
-                                                 new OnlineStatus(NavStatus.ERROR, "ERROR") };
-            }
+            get { return StatusList(null); }
         }
 
         public static List<OnlineStatus> Names
         {
-            get
-            {
-                return new List<OnlineStatus> { new OnlineStatus(NavStatus.RECEIVED, "Befogadva"),
-                                                 new OnlineStatus(NavStatus.PROCESSING, "Feldolgozás alatt"),
-                                                 new OnlineStatus(NavStatus.DONE, "Feldolgozva"),
-                                                 new OnlineStatus(NavStatus.ABORTED, "Megszakítva"),
-                                                 new OnlineStatus(NavStatus.ERROR, "Küldési hiba") };
-            }
+            get { return StatusList(new string[] { "Befogadva", "Feldolgozás alatt", "Feldolgozva", "Megszakítva", "Küldési hiba" }); }
+        }
+
+        private static List<OnlineStatus> StatusList(string[] pNames)
+        {
+            List<OnlineStatus> list = new List<OnlineStatus>();
+            foreach (NavStatus status in Enum.GetValues(typeof(NavStatus)))
+                list.Add(new OnlineStatus(status, pNames == null ? status.ToString() : pNames[(int)status]));
+            return list;
         }
     }
 }
