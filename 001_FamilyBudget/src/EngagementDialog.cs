@@ -328,7 +328,7 @@ namespace FamilyBudget {
 			this.monthRepeatLabel.Name = "monthRepeatLabel";
 			this.monthRepeatLabel.Size = new System.Drawing.Size(99, 13);
 			this.monthRepeatLabel.TabIndex = 105;
-			this.monthRepeatLabel.Text = "Ismétlődés (hónap):*";
+			this.monthRepeatLabel.Text = "Ismétlődés (hó):*";
 			// 
 			// monthRepeatNumericUpDown
 			// 
