@@ -1,5 +1,6 @@
 using System;
 using System.Data.SqlClient;
+using System.Globalization;
 using System.IO;
 using System.Text.RegularExpressions;
 using System.Windows.Forms;
@@ -38,9 +39,28 @@ namespace HostExample
                         connection.Close();
                         Console.WriteLine("Feltöltésre felvéve: " + args[3]);
                         return 0;
+                    case "settings":
+                        // settings <teszt|eles> <login> <jelszó> <aláíró kulcs> <cserekulcs> <adószám> [ÁFA határ (ezer Ft)] [figyelés kezdete]
+                        SaveSettings(connection, args);
+                        Console.WriteLine("Beállítások mentve");
+                        return 0;
                     case "istoupload":
                         // istoupload <szamlaId> <vevő adószáma>
+                        new OnlineInvoiceManager();
                         Console.WriteLine(CreateOnlineInvoiceToNav.IsToUpload(int.Parse(args[1]), args[2], connection));
+                        return 0;
+                    case "token":
+                        Console.WriteLine(new OnlineInvoiceManager().ExchangeToken());
+                        return 0;
+                    case "taxnumber":
+                        // taxnumber <adószám>
+                        new OnlineInvoiceManager();
+                        Console.WriteLine(CreateOnlineInvoiceToNav.CheckTaxNumber(args[1]));
+                        return 0;
+                    case "status":
+                        // status <tranzakció azonosító> <szamlaId>
+                        new OnlineInvoiceManager().ManageInvoiceStatus(args[1], connection, int.Parse(args[2]));
+                        Console.WriteLine("Státusz lekérdezve: " + args[1]);
                         return 0;
                     case "xml":
                         // xml <szamlaId> [CREATE|MODIFY|STORNO]
@@ -55,13 +75,58 @@ namespace HostExample
                         Application.Run(form);
                         return 0;
                 }
-                Console.Error.WriteLine("Használat: HostExample.exe [createdb | queue <szamlaId> <avatarId> <szamlaszam> <vevo> [invoiceXmlType] | istoupload <szamlaId> <adoszam> | xml <szamlaId> [CREATE|MODIFY|STORNO] | form [szamlaId]]");
+                Console.Error.WriteLine("Használat: HostExample.exe [createdb | settings <teszt|eles> <login> <jelszo> <alairoKulcs> <csereKulcs> <adoszam> [afaHatar] [kezdet] | queue <szamlaId> <avatarId> <szamlaszam> <vevo> [invoiceXmlType] | istoupload <szamlaId> <adoszam> | token | taxnumber <adoszam> | status <tranzakcioId> <szamlaId> | xml <szamlaId> [CREATE|MODIFY|STORNO] | form [szamlaId]]");
                 return 2;
             }
             catch (Exception ex)
             {
                 Console.Error.WriteLine(ex.Message);
                 return 1;
+            }
+        }
+
+        /// <summary>
+        /// The module's settings row (PluginParam, SettingTable XML): the credentials go to the test or the live fields, TestUsed tells which are used
+        /// </summary>
+        private static void SaveSettings(SqlConnection pConnection, string[] pArgs)
+        {
+            SettingParamDataSet settings = new SettingParamDataSet();
+            SettingParamDataSet.SettingTableRow row = settings.SettingTable.NewSettingTableRow();
+            row.TestUsed = pArgs[1] != "eles";
+            if (row.TestUsed)
+            {
+                row.TechnikaiFelhasznalo = pArgs[2];
+                row.Jelszo = pArgs[3];
+                row.AlairoKulcs = pArgs[4];
+                row.CsereKulcs = pArgs[5];
+            }
+            else
+            {
+                row.ElesTechnFelhasznalo = pArgs[2];
+                row.ElesJelszo = pArgs[3];
+                row.ElesAlairoKulcs = pArgs[4];
+                row.ElesCsereKulcs = pArgs[5];
+            }
+            row.TaxNumber = pArgs[6];
+            row.TimerInterval = 15;
+            row.VatValueLimit = pArgs.Length > 7 ? decimal.Parse(pArgs[7], CultureInfo.InvariantCulture) : 100;
+            row.MonitoringStartDate = pArgs.Length > 8 ? DateTime.Parse(pArgs[8], CultureInfo.InvariantCulture) : new DateTime(2018, 7, 1);
+            settings.SettingTable.AddSettingTableRow(row);
+            StringWriter xml = new StringWriter();
+            settings.WriteXml(xml);
+            pConnection.Open();
+            try
+            {
+                using (SqlCommand command = new SqlCommand("DELETE FROM PluginParam WHERE Id = @Id; INSERT INTO PluginParam (Id, Value) VALUES (@Id, @Value)", pConnection))
+                {
+                    command.Parameters.AddWithValue("@Id", new Guid("b9e3f42b-029a-4b8e-933a-4732b4eb153e"));
+                    command.Parameters.AddWithValue("@Value", xml.ToString());
+                    command.ExecuteNonQuery();
+                }
+            }
+            finally
+            {
+                pConnection.Close();
             }
         }
 

@@ -122,7 +122,7 @@ namespace SqlServer
                 case bool b: raw.sqlite3_bind_int64(stmt, index, b ? 1 : 0); break;
                 case byte or short or int or long: raw.sqlite3_bind_int64(stmt, index, Convert.ToInt64(value)); break;
                 case float or double or decimal: raw.sqlite3_bind_double(stmt, index, Convert.ToDouble(value)); break;
-                case DateTime t: raw.sqlite3_bind_text(stmt, index, t.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture)); break;
+                case DateTime t: raw.sqlite3_bind_text(stmt, index, t.ToString("yyyy-MM-dd HH:mm:ss.FFF", CultureInfo.InvariantCulture)); break;
                 case Guid g: raw.sqlite3_bind_text(stmt, index, g.ToString("D").ToUpperInvariant()); break;
                 case byte[] bytes: raw.sqlite3_bind_blob(stmt, index, bytes); break;
                 default: raw.sqlite3_bind_text(stmt, index, (string)value); break;

@@ -555,10 +555,10 @@ namespace OnlineInvoice
                 switch (row.tipus)
                 {
                     case (int)OperationType.MODIFY:
-                        chrow.InvoiceXmlType = (int)OperationType.MODIFY;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.MODIFY;
                         break;
                     case (int)OperationType.STORNO:
-                        chrow.InvoiceXmlType = (int)OperationType.STORNO;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.STORNO;
                         break;
                     default:
                         chrow.InvoiceXmlType = (int)OperationType.CREATE;
@@ -594,10 +594,10 @@ namespace OnlineInvoice
                 switch (row.Tipus)
                 {
                     case (int)OperationType.MODIFY:
-                        chrow.InvoiceXmlType = (int)OperationType.MODIFY;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.MODIFY;
                         break;
                     case (int)OperationType.STORNO:
-                        chrow.InvoiceXmlType = (int)OperationType.STORNO;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.STORNO;
                         break;
                     default:
                         chrow.InvoiceXmlType = (int)OperationType.CREATE;
@@ -633,10 +633,10 @@ namespace OnlineInvoice
                 switch (row.tipus)
                 {
                     case (int)OperationType.MODIFY:
-                        chrow.InvoiceXmlType = (int)OperationType.MODIFY;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.MODIFY;
                         break;
                     case (int)OperationType.STORNO:
-                        chrow.InvoiceXmlType = (int)OperationType.STORNO;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.STORNO;
                         break;
                     default:
                         chrow.InvoiceXmlType = (int)OperationType.CREATE;
@@ -675,10 +675,10 @@ namespace OnlineInvoice
                 switch (row.TypeId)
                 {
                     case (int)OperationType.MODIFY:
-                        chrow.InvoiceXmlType = (int)OperationType.MODIFY;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.MODIFY;
                         break;
                     case (int)OperationType.STORNO:
-                        chrow.InvoiceXmlType = (int)OperationType.STORNO;
+                        chrow.InvoiceXmlType = (int)NavInvoiceOperationType.STORNO;
                         break;
                     default:
                         chrow.InvoiceXmlType = (int)OperationType.CREATE;

@@ -459,7 +459,8 @@ namespace OnlineInvoice{
             public static bool IsInternet(){
                 try{
                     System.Net.NetworkInformation.Ping ping=new System.Net.NetworkInformation.Ping();
-                    System.Net.NetworkInformation.PingReply pr=ping.Send("nav.gov.hu",3000);
+                    string serviceUrl=new AppSettings().Load().serviceUrl;
+                    System.Net.NetworkInformation.PingReply pr=ping.Send(string.IsNullOrEmpty(serviceUrl) ? "nav.gov.hu" : new Uri(serviceUrl).Host,3000);
                     if(pr.Status==System.Net.NetworkInformation.IPStatus.Success){
                         return true;
                     }
