@@ -2,7 +2,8 @@
 -- invoices. Head and partner ids are given per product (SG 1xx, MP 2xx, KH 3xx, CX 4xx) so that
 -- the module's OnlineInvoice.SzamlaId stays unambiguous with all four products in one database.
 -- Tipus/tipus/TypeId: 0 normal, 1 modify, 2 storno. The examples suit a VAT limit of 100 (x1000 HUF)
--- and a MonitoringStartDate before March 2025.
+-- and a MonitoringStartDate before March 2025. SG and MP keep a private buyer's tax number as ''
+-- (the module reads theirs without a null check), KH and CX as NULL.
 
 -- SG: Signalmik
 CREATE TABLE sg_partner (
@@ -252,7 +253,7 @@ INSERT INTO sg_partner (id, nev, adoszam, cim, irszam, varos, kozterulet, kozter
 (103, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
 (104, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3. B ép. 1. lh.', '3300', 'Eger', 'Dobó', 'tér', '3', 'B', '1', NULL, NULL),
 (105, 'Delta Szerviz Kft.', '27182810-2-43', '1119 Budapest, Fehérvári út 80.', '1119', 'Budapest', 'Fehérvári', 'út', '80', NULL, NULL, NULL, NULL),
-(106, 'Kovács János', NULL, '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
+(106, 'Kovács János', '', '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
 
 INSERT INTO MP_Partner (Id, Nev, Adoszam, Cim, Irszam, Varos, Kozterulet, KozteruletJelleg, Hazsam, Epulet, Lepcsohaz, Emelet, Ajto) VALUES
 (201, 'Minta Szolgáltató Kft.', '12345678-2-41', '1051 Budapest, Fő utca 1.', '1051', 'Budapest', 'Fő', 'utca', '1', NULL, NULL, NULL, NULL),
@@ -260,7 +261,7 @@ INSERT INTO MP_Partner (Id, Nev, Adoszam, Cim, Irszam, Varos, Kozterulet, Kozter
 (203, 'Alfa Kereskedelmi Kft.', '24680132-2-42', '1052 Budapest, Váci utca 12. 2/5', '1052', 'Budapest', 'Váci', 'utca', '12', NULL, NULL, '2', '5'),
 (204, 'Bükk Építő Zrt.', '11223346-2-05', '3300 Eger, Dobó tér 3. B ép. 1. lh.', '3300', 'Eger', 'Dobó', 'tér', '3', 'B', '1', NULL, NULL),
 (205, 'Delta Szerviz Kft.', '27182810-2-43', '1119 Budapest, Fehérvári út 80.', '1119', 'Budapest', 'Fehérvári', 'út', '80', NULL, NULL, NULL, NULL),
-(206, 'Kovács János', NULL, '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
+(206, 'Kovács János', '', '6720 Szeged, Kárász utca 6.', '6720', 'Szeged', 'Kárász', NULL, '6', NULL, NULL, NULL, NULL);
 
 INSERT INTO KH_Partner (Id, Nev, Adoszam, Cim, Irszam, Varos, Kozterulet, KozteruletJelleg, Hazszam, Epulet, Lepcsohaz, Emelet, Ajto) VALUES
 (301, 'Minta Szolgáltató Kft.', '12345678-2-41', '1051 Budapest, Fő utca 1.', '1051', 'Budapest', 'Fő', 'utca', '1', NULL, NULL, NULL, NULL),

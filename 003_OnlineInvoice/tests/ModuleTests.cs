@@ -1,0 +1,96 @@
+using System;
+using System.Collections.Generic;
+using Xunit;
+
+namespace OnlineInvoice.Tests
+{
+    /// <summary>
+    /// What the host calls (settings, token, tax number, IsToUpload, status) and the rules of IsNavFinalized and the status mapping
+    /// </summary>
+    public class ModuleTests
+    {
+        [Fact]
+        public void SettingsChooseTestOrLiveCredentials()
+        {
+            StandIns.Product("SG");
+            try
+            {
+                StandIns.Settings("eles", StandIns.Password);
+                SettingsValue settings = new SettingsValue();
+                settings.Load();
+                Assert.False(settings.TestUsed);
+                Assert.Equal(StandIns.Login, settings.ElesTechnFelhasznalo);
+                Assert.Equal(100m, settings.VatValueLimit);
+                Assert.Matches("^[0-9a-f]{48}$", StandIns.Host("token"));
+                Assert.False(OnlineSzamla.Utils.tesztUsed);
+                StandIns.Settings("eles", "rossz");
+                Assert.Contains("INVALID_SECURITY_USER", StandIns.Host("token"));
+            }
+            finally
+            {
+                StandIns.Settings("teszt", StandIns.Password);
+            }
+            Assert.Matches("^[0-9a-f]{48}$", StandIns.Host("token"));
+            Assert.True(OnlineSzamla.Utils.tesztUsed);
+        }
+
+        [Fact]
+        public void CheckTaxNumberAsksTheService()
+        {
+            StandIns.Product("SG");
+            Assert.Equal("0", StandIns.Host("taxnumber", "87654321-2-13"));
+            Assert.Equal("-1", StandIns.Host("taxnumber", "27182810-2-43"));
+        }
+
+        [Fact]
+        public void IsToUploadRefusals()
+        {
+            StandIns.Product("SG");
+            Assert.Equal("-10", StandIns.Host("istoupload", "103", ""));
+            Assert.Equal("-11", StandIns.Host("istoupload", "103", "87654321-2-13"));
+            Assert.Equal("-5", StandIns.Host("istoupload", "999", "27182810-2-43"));
+            Assert.Equal("-1", StandIns.Host("istoupload", "102", "27182810-2-43"));
+            Assert.Equal("0", StandIns.Host("istoupload", "103", "27182810-2-43"));
+        }
+
+        [Fact]
+        public void IsNavFinalizedRefusals()
+        {
+            StandIns.Queue("MP", 205, "MP-2025/0005");
+            List<string> messages = new List<string>();
+            StandIns.Answering(() =>
+            {
+                foreach (string[] invoice in new[] { new[] { "202", "24680132-2-42" }, new[] { "203", "27182810-2-43" }, new[] { "205", "87654321-2-13" }, new[] { "999", "87654321-2-13" } })
+                {
+                    string message;
+                    int result = CreateOnlineInvoiceToNav.IsNavFinalized(int.Parse(invoice[0]), 1, "MP", "Vevő", StandIns.Product("MP"), invoice[1], out message, 0);
+                    messages.Add(result + " " + message);
+                }
+            });
+            Assert.Equal(new[] { "-1 Nem kell feltölteni, mert ÁFA kisebb a kötelező értéknél", "-6 Hibás vagy hiányzó vevő adószám",
+                                 "-2 Korábban már megtörtént a számla feltöltése", "-5 Hibás belső azonosító (SzamlaId)" }, messages);
+        }
+
+        [Fact]
+        public void ServiceStatusesMapToNavStatus()
+        {
+            Assert.Equal((int)NavStatus.DONE, StandIns.Send("CX", 402, "CX-2025/0002").NavStatus);
+            OnlineInvoiceDataSet.OnlineInvoiceRow again = StandIns.Send("CX", 402, "CX-2025/0002");
+            Assert.Equal("ABORTED", again.NavStatusText);
+            Assert.Equal("Megszakítva", OnlineStatus.Names[again.NavStatus].Name);
+            Assert.NotEqual("", StandIns.Scalar("SELECT StatusLog FROM OnlineInvoiceItem WHERE OnlineInvoiceId = @p0", again.Id));
+            try
+            {
+                StandIns.Settings("teszt", "rossz");
+                OnlineInvoiceDataSet.OnlineInvoiceRow error = StandIns.Send("SG", 105, "SG-2025/0005");
+                Assert.Equal((int)NavStatus.ERROR, error.NavStatus);
+                Assert.True(error.IsTransactionIdNull());
+                Assert.Contains("Hiba válasz (XML)", error.ResponseLog);
+            }
+            finally
+            {
+                StandIns.Settings("teszt", StandIns.Password);
+            }
+        }
+    }
+}
