@@ -77,6 +77,9 @@ namespace FamilyBudget
 
         private void BookingColumnForm_Load(object sender, EventArgs e)
         {
+            // Mono's BindingSource refuses a Sort while its DataSet is still being initialized.
+            columnsBindingSource.Sort = "SequenceNr";
+            subColumnBindingSource.Sort = "Name";
             settingRow = DataManager.LoadSettings();
 
             sideCombo.DataSource = FamilyBudgetEnums.Sides.Names;
@@ -172,6 +175,10 @@ namespace FamilyBudget
             DataView columnView = new DataView(bookingColumnDataSet.Columns);
             columnView.Sort = "Name ASC";
             bookingColumnDataSet.Columns.DefaultView.Sort = "Name ASC";
+            // Mono's ComboBox keeps the deleted rows among its items until the list is reset,
+            // and their text in its edit box.
+            columnsBindingSource.ResetBindings(false);
+            rovatCombo.Text = string.Empty;
         }
 
         private void BookingDialog_Shown(object sender, EventArgs e)
@@ -455,7 +462,6 @@ namespace FamilyBudget
             // 
             this.columnsBindingSource.DataMember = "Columns";
             this.columnsBindingSource.DataSource = this.bookingColumnDataSet;
-            this.columnsBindingSource.Sort = "SequenceNr";
             // 
             // bookingColumnDataSet
             // 
@@ -595,7 +601,6 @@ namespace FamilyBudget
             // 
             this.subColumnBindingSource.DataMember = "SubColumn";
             this.subColumnBindingSource.DataSource = this.bookingSubColumnDataSet;
-            this.subColumnBindingSource.Sort = "Name";
             // 
             // bookingSubColumnDataSet
             // 

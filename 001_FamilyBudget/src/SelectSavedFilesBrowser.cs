@@ -114,7 +114,7 @@ namespace FamilyBudget
         /// <summary>
         /// Builds one row per Column*.xml file and fills the other file kinds into the same rows by
         /// position. The nth file of each kind is matched with the nth Column file in
-        /// Directory.GetFiles order, so a set is only consistent if every kind exists for each
+        /// name order, so a set is only consistent if every kind exists for each
         /// backup.
         /// </summary>
         private void SelectDataBaseBrowser_Load(object sender, EventArgs e)
@@ -125,6 +125,7 @@ namespace FamilyBudget
 
             // Throws if the folder does not exist; nothing here catches it.
             files = Directory.GetFiles(mBackupPath,"Column*.xml");
+            Array.Sort(files);
             for (int i = 0; i < files.Length; i++)
             {
                 Browser.Rows.Add(1);
@@ -143,6 +144,7 @@ namespace FamilyBudget
             dateMax = files.Length;
             files = null;
             files = Directory.GetFiles(mBackupPath,"Settings*.xml");
+            Array.Sort(files);
             max = files.Length;
             // Example: with 3 Column and 5 Settings files, only the first 3 Settings files are
             // placed, into rows 0 to 2.
@@ -152,6 +154,7 @@ namespace FamilyBudget
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"Journal*.xml");
+            Array.Sort(files);
             max = files.Length;
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
@@ -159,6 +162,7 @@ namespace FamilyBudget
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"Loan*.xml");
+            Array.Sort(files);
             max = files.Length;
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
@@ -166,6 +170,7 @@ namespace FamilyBudget
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"Engagement*.xml");
+            Array.Sort(files);
             max = files.Length;
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
@@ -173,6 +178,7 @@ namespace FamilyBudget
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"SubColumn*.xml");
+            Array.Sort(files);
             max = files.Length;
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
@@ -180,6 +186,7 @@ namespace FamilyBudget
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"PhotosPath*.xml");
+            Array.Sort(files);
             max = files.Length;
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
@@ -187,6 +194,7 @@ namespace FamilyBudget
 
             files = null;
             files = Directory.GetFiles(mBackupPath,"Expected*.xml");
+            Array.Sort(files);
             max = files.Length;
             if (max > dateMax) max = dateMax;
             for (int i = 0; i < max; i++)
