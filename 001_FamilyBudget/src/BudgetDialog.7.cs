@@ -13,6 +13,30 @@ namespace FamilyBudget
         /// Data files of a budget folder, in the order of the restore browser's columns below.
         private static readonly string[] xmlFiles = { "Settings", "Column", "SubColumn", "PhotosPath", "Journal", "Loan", "Expected", "Engagement" };
 
+        protected override void OnLoad(EventArgs e)
+        {
+            // Mono's BindingSource forgets a DataMember set before its DataSource when that source is
+            // another BindingSource (the designer's order) and does not follow the parent's rows: the
+            // related lists are named again, and bound anew to their grids, whenever the parent changes.
+            RelateItems(bookingItemsBindingSource, bookingSubItemsBindingSource, rovatLogSubBrowser, "FK_BookingItems_BookingSubItems");
+            RelateItems(loanBindingSource, loanItemBindingSource, paidBrowser, "FK_Loan_LoanItem");
+            RelateItems(engagementBindingSource, engagementItemBindingSource, engItemBrowser, "FK_Engagement_EngagementItem");
+            base.OnLoad(e);
+        }
+
+        private static void RelateItems(BindingSource pParent, BindingSource pItems, DataGridView pGrid, string pRelation)
+        {
+            EventHandler relate = delegate
+            {
+                pItems.DataMember = string.Empty;
+                pItems.DataMember = pRelation;
+                pGrid.DataSource = null;
+                pGrid.DataSource = pItems;
+            };
+            pParent.ListChanged += delegate { relate(null, null); };
+            pParent.PositionChanged += relate;
+        }
+
         #region Period
 
         private void rangeLinkLabel_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
