@@ -109,6 +109,7 @@ namespace FamilyBudget
                 else
                 {
                     ExecuteBackup();
+                    forcedClosing = true;
                     Application.Exit();
                 }
             }
@@ -130,6 +131,7 @@ namespace FamilyBudget
             else
             {
                 ExecuteBackup();
+                forcedClosing = true;
                 Application.Exit();
                 return false;
             }
