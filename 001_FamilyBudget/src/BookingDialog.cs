@@ -178,6 +178,7 @@ namespace FamilyBudget
             // Mono's ComboBox keeps the deleted rows among its items until the list is reset,
             // and their text in its edit box.
             columnsBindingSource.ResetBindings(false);
+            rovatCombo.SelectedIndex = -1;
             rovatCombo.Text = string.Empty;
         }
 

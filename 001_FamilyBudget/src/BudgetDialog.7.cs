@@ -10,7 +10,7 @@ namespace FamilyBudget
 {
     public partial class BudgetDialog : BaseForm
     {
-        /// Data files of a budget folder, in the order of the restore browser's columns below.
+        /// Data files of a budget folder; restoreBtn_Click takes a backup's files in this order.
         private static readonly string[] xmlFiles = { "Settings", "Column", "SubColumn", "PhotosPath", "Journal", "Loan", "Expected", "Engagement" };
 
         protected override void OnLoad(EventArgs e)
