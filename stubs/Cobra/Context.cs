@@ -35,8 +35,8 @@ namespace Cobra.Context
     }
 
     /// <summary>
-    /// Shows the program's splash (the SplashBase class in the program's assembly), then the
-    /// main form once the splash is ready; the loop ends when the main form closes.
+    /// Shows the program's splash (the SplashBase class in the program's assembly) until it is
+    /// ready, closes it, then shows the main form; the loop ends when the main form closes.
     /// </summary>
     public class CApplicationContext : ApplicationContext
     {
@@ -80,7 +80,7 @@ namespace Cobra.Context
             mReadyTimer.Dispose();
             mSplash.SetStatus("Program betöltése...");
             mSplash.Refresh();
-            ShowMainForm();
+            mSplash.FormClosed += (s, e) => ShowMainForm();
             mSplash.Close();
         }
 
