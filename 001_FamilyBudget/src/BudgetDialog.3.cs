@@ -359,10 +359,13 @@ namespace FamilyBudget
             }
         }
 
+        private Timer imageTimer;
+
         private void ShowPhotos()
         {
             try
             {
+                if (imageTimer != null) imageTimer.Dispose();
                 photosPathDataSet = DataManager.LoadPhotoPath(photosPathDataSet);
                 // With no photo paths, the label is shown in place of the panel. Clicking the
                 // label (photoLabel_Click) opens the path dialog.
@@ -373,8 +376,6 @@ namespace FamilyBudget
                 }
                 else
                 {
-                    Timer imageTimer;
-
                     photoLabel.Visible = false;
                     photoPanel.Visible = true;
 
