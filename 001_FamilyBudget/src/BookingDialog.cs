@@ -157,11 +157,6 @@ namespace FamilyBudget
                 // user picks one.
                 rovatCombo.SelectedIndex = -1;
             }
-            // Mono's grid shows only the rows it had when it was bound, and has already begun a new
-            // row there: that row is dropped and the grid bound again.
-            subColumnLogBindingSource.CancelEdit();
-            Grid.DataSource = null;
-            Grid.DataSource = subColumnLogBindingSource;
         }
 
         private void FillColumnsTable()
@@ -221,7 +216,7 @@ namespace FamilyBudget
             int newId = mId = DataManager.UdateColumnLogRow(crow);
             foreach (BookingDialogDataSet.SubColumnLogRow row in bookingDialogDataSet.SubColumnLog.Rows)
             {
-                // Mono's grid leaves rows it began and nobody filled among the rows.
+                // A row added with the grid's new-row button and left empty is not saved.
                 if (row.IsSubColumnIdNull() || row.IsAmountNull()) continue;
                 // Links each sub-row to the saved key, which for a new entry is known only after
                 // the call above.

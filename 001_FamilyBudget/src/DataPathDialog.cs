@@ -98,11 +98,6 @@ namespace FamilyBudget {
 			this.dataManagerDataSet.DataPath.NameColumn.DefaultValue = string.Empty;
 			this.dataManagerDataSet.DataPath.DatabasePathColumn.DefaultValue = string.Empty;
 			this.dataManagerDataSet.DataPath.BackupPathColumn.DefaultValue = string.Empty;
-			// Mono's grid shows only the rows it had when it was bound, and has already begun a new
-			// row there: that row is dropped and the grid bound again.
-			this.dataPathBindingSource.CancelEdit();
-			this.Grid.DataSource = null;
-			this.Grid.DataSource = this.dataPathBindingSource;
 		}
 
 		protected override void OnPreValidate()

@@ -1,6 +1,8 @@
 // Stand-in for the vendor's library (Cobra.Custom): grids, grid columns, tool strips and edit controls.
 using System;
+using System.Collections;
 using System.ComponentModel;
+using System.Data;
 using System.Drawing;
 using System.Globalization;
 using System.IO;
@@ -71,6 +73,12 @@ namespace Cobra.Custom
             else RaiseOpen();
         }
 
+        protected override void OnColumnAdded(DataGridViewColumnEventArgs e)
+        {
+            LookupComboBoxCell.Attach(e.Column);
+            base.OnColumnAdded(e);
+        }
+
         protected override void OnCellDoubleClick(DataGridViewCellEventArgs e)
         {
             base.OnCellDoubleClick(e);
@@ -139,10 +147,36 @@ namespace Cobra.Custom
     }
 
     /// <summary>
-    /// Editable grid; double-click or F4 in a TextColumn cell raises the column's lookup.
+    /// Editable grid; double-click or F4 in a TextColumn cell raises the column's lookup. New rows
+    /// come from the tool strip's new-row button: the grid's own new-row line stays off, as Mono's
+    /// DataGridView adds phantom rows from it and fails when it commits one.
     /// </summary>
     public class CDataGrid : DataGridView
     {
+        public CDataGrid()
+        {
+            base.AllowUserToAddRows = false;
+        }
+
+        /// <summary>
+        /// Whether the tool strip's new-row button may add rows.
+        /// </summary>
+        public new bool AllowUserToAddRows { get; set; } = true;
+
+        /// <summary>
+        /// Counts the new-row line that the new-row button stands for, as DataGridView's RowCount does.
+        /// </summary>
+        public new int RowCount
+        {
+            get { return base.RowCount + (AllowUserToAddRows ? 1 : 0); }
+        }
+
+        protected override void OnColumnAdded(DataGridViewColumnEventArgs e)
+        {
+            LookupComboBoxCell.Attach(e.Column);
+            base.OnColumnAdded(e);
+        }
+
         protected override void OnCellDoubleClick(DataGridViewCellEventArgs e)
         {
             base.OnCellDoubleClick(e);
@@ -159,6 +193,43 @@ namespace Cobra.Custom
         {
             TextColumn column = Columns[pColumnIndex] as TextColumn;
             if (column != null && !column.ReadOnly) column.RaiseLookup(pColumnIndex, pRowIndex);
+        }
+    }
+
+    /// <summary>
+    /// Combo cell that shows the item's display member for the value and takes the chosen item's
+    /// value back: Mono's own shows the bare value and converts the shown text to the value's type.
+    /// </summary>
+    internal class LookupComboBoxCell : DataGridViewComboBoxCell
+    {
+        internal static void Attach(DataGridViewColumn pColumn)
+        {
+            if (pColumn is DataGridViewComboBoxColumn && !(pColumn.CellTemplate is LookupComboBoxCell))
+                pColumn.CellTemplate = new LookupComboBoxCell();
+        }
+
+        protected override object GetFormattedValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
+        {
+            object text = Lookup(ValueMember, value, DisplayMember);
+            return text != null ? text.ToString() : base.GetFormattedValue(value, rowIndex, ref cellStyle, valueTypeConverter, formattedValueTypeConverter, context);
+        }
+
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        {
+            return Lookup(DisplayMember, formattedValue, ValueMember) ?? base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+        }
+
+        private object Lookup(string pFromMember, object pValue, string pToMember)
+        {
+            IList list = DataSource as IList ?? (DataSource is IListSource ? ((IListSource)DataSource).GetList() : null);
+            if (list == null || pValue == null || Convert.IsDBNull(pValue) || ValueMember.Length == 0 || DisplayMember.Length == 0) return null;
+            foreach (object item in list)
+            {
+                PropertyDescriptorCollection properties = TypeDescriptor.GetProperties(item);
+                if (Convert.ToString(properties[pFromMember].GetValue(item)) == Convert.ToString(pValue))
+                    return properties[pToMember].GetValue(item);
+            }
+            return null;
         }
     }
 
@@ -301,8 +372,15 @@ namespace Cobra.Custom
             int index;
             if (source != null)
             {
-                source.AddNew();
-                index = source.Position = source.Count - 1;
+                // Added to the table at once: Mono's DataView announces a row begun with AddNew
+                // again when it is committed, and the grid then shows it twice.
+                DataView view = source.List as DataView;
+                if (view == null) return;
+                DataRow row = view.Table.NewRow();
+                view.Table.Rows.Add(row);
+                for (index = 0; index < view.Count && view[index].Row != row; index++) { }
+                if (index == view.Count) return;
+                source.Position = index;
             }
             else if (DataGrid.DataSource == null)
                 index = DataGrid.Rows.Add();
@@ -333,6 +411,7 @@ namespace Cobra.Custom
 
         public void EndInit()
         {
+            newBtn.Visible = DataGrid == null || DataGrid.AllowUserToAddRows;
         }
     }
 
