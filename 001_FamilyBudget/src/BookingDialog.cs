@@ -207,7 +207,7 @@ namespace FamilyBudget
             if (mSide == 1) crow.IncomeAmount = (decimal)amountDecimalEdit.Value;
             else crow.CostAmount = (decimal)amountDecimalEdit.Value;
             crow.Date = (DateTime)dateEdit.Value;
-            if (noteTextBox.TextLength > 0) crow.Note = noteTextBox.Text;
+            crow.Note = noteTextBox.Text;
             crow.ColumnId = (int)rovatCombo.SelectedValue;
             crow.ColumnName = rovatCombo.Text;
 

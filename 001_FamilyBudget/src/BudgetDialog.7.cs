@@ -195,7 +195,7 @@ namespace FamilyBudget
         private void CreateDiagram(bool pIsCost)
         {
             pieChart.Clear();
-            if (pIsCost)
+            if (pIsCost && showPieOutDiagramBtn.Enabled)
             {
                 foreach (BudgetDialogDataSet.BudgetExtractOutRow row in budgetDialogDataSet.BudgetExtractOut.Rows)
                     pieChart.Add(row.ColumnType, row.CostAmount, Color.FromArgb(row.BrushColor));

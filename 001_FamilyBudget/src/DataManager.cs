@@ -771,8 +771,8 @@ namespace FamilyBudget
                 _row = _data.Loan.NewLoanRow();
 
                 // The new Id is the highest existing Id plus one, or 1 when the table is empty.
-                // For example, with Ids 1, 2 and 5 the new row gets 6. Gaps left by deletions are
-                // never reused, so an Id stays unique only within this one file.
+                // For example, with Ids 1, 2 and 5 the new row gets 6. A deleted top Id is given
+                // again, so DeleteLoanRow removes the loan's LoanItem rows with it.
                 List<int> lst_id = _data.Loan.AsEnumerable().Select(rr => rr.Id).Distinct().ToList();
 
                 if (lst_id.Count == 0)
@@ -811,8 +811,8 @@ namespace FamilyBudget
 
             string _fileName = CurrentDataPath + "\\Loan.xml";
 
-            // The loop stops at the first row with a matching Id. LoanItem rows of the deleted
-            // loan stay in the file.
+            // The loop stops at the first row with a matching Id. The loan's LoanItem rows are
+            // deleted too, so a new loan given the same Id starts with no repayments.
             for (int i = _data.Loan.Rows.Count - 1; i > -1; i--)
             {
                 if ((int)_data.Loan.Rows[i][_data.Loan.IdColumn] == pLoanId)
@@ -820,6 +820,11 @@ namespace FamilyBudget
                     _data.Loan.Rows[i].Delete();
                     break;
                 }
+            }
+            for (int i = _data.LoanItem.Rows.Count - 1; i > -1; i--)
+            {
+                if ((int)_data.LoanItem.Rows[i][_data.LoanItem.LoanIdColumn] == pLoanId)
+                    _data.LoanItem.Rows[i].Delete();
             }
 
             try
@@ -1135,7 +1140,8 @@ namespace FamilyBudget
 
             string _fileName = CurrentDataPath + "\\Engagement.xml";
 
-            // Only the Engagement row is removed. Its EngagementItem rows remain.
+            // The Engagement row is removed with its EngagementItem rows, so a new item given the
+            // same Id starts with no payments.
             for (int i = _data.Engagement.Rows.Count - 1; i > -1; i--)
             {
                 if ((int)_data.Engagement.Rows[i][_data.Engagement.IdColumn] == pEngagementId)
@@ -1143,6 +1149,11 @@ namespace FamilyBudget
                     _data.Engagement.Rows[i].Delete();
                     break;
                 }
+            }
+            for (int i = _data.EngagementItem.Rows.Count - 1; i > -1; i--)
+            {
+                if ((int)_data.EngagementItem.Rows[i][_data.EngagementItem.EngagementIdColumn] == pEngagementId)
+                    _data.EngagementItem.Rows[i].Delete();
             }
 
             try

@@ -44,13 +44,14 @@ namespace FamilyBudget
             Application.EnableVisualStyles();
             Application.SetCompatibleTextRenderingDefault(false);
             BudgetDialog BudgetDialog = new BudgetDialog();
-            // The form is run only through the splash context; when ShowSplash is false, Main
-            // returns without showing any window.
+            // The form is run through the splash context; when ShowSplash is false, without it.
             if (UserConfig.ShowSplash)
             {
                 CApplicationContext context = new CApplicationContext(BudgetDialog);
                 Application.Run(context);
             }
+            else
+                Application.Run(BudgetDialog);
         }
     }
 }

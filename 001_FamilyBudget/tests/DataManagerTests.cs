@@ -1,4 +1,7 @@
 using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -104,7 +107,7 @@ namespace FamilyBudget.Tests
         public void LoanPaidWhenRepaymentsReachAmount()
         {
             LoanDialogDataSet ds = new LoanDialogDataSet();
-            LoanDialogDataSet.LoanRow loan = ds.Loan.NewLoanRow();
+            LoanDialogDataSet.LoanRow loan = new LoanDialogDataSet().Loan.NewLoanRow();
             loan.Id = -1;
             loan.Date = DateTime.Today;
             loan.Partner = "Péter";
@@ -122,10 +125,16 @@ namespace FamilyBudget.Tests
             item.PaidAmount = 40000;
             DataManager.SaveLoanItemRow(item, 1);
             Assert.True(DataManager.LoadLoan(ds).Loan.FindById(1).IsPaid);
+
+            DataManager.DeleteLoanRow(1);
+            DataManager.SaveLoanRow(loan);
+            loan = DataManager.LoadLoan(new LoanDialogDataSet()).Loan.Single();
+            Assert.False(loan.IsPaid);
+            Assert.Empty(loan.GetLoanItemRows());
         }
 
         [Fact]
-        public void EngagementSaveCloseDelete()
+        public void EngagementSaveCloseDeleteThenAdd()
         {
             EngagementDialogDataSet ds = new EngagementDialogDataSet();
             EngagementDialogDataSet.EngagementRow row = ds.Engagement.AddEngagementRow(-1, "Lakbér", 0, 80000, -1, 5, 1, 1, false);
@@ -134,13 +143,43 @@ namespace FamilyBudget.Tests
 
             ds = DataManager.LoadEngagement(ds);
             Assert.Equal(new[] { 1, 2 }, ds.Engagement.Select(r => r.Id).ToArray());
-            row = ds.Engagement.FindById(2);
+            row = ds.Engagement.FindById(1);
             row.IsClosed = true;
             DataManager.SaveEngagementRow(row);
-            DataManager.DeleteEngagementRow(1);
+            DataManager.SaveEngagementItemRow(ds.EngagementItem.AddEngagementItemRow(-1, ds.Engagement.FindById(2), 80000, DateTime.Today), 2);
+            DataManager.DeleteEngagementRow(2);
+            DataManager.SaveEngagementRow(new EngagementDialogDataSet().Engagement.AddEngagementRow(-1, "Víz", 0, 9000, -1, 5, 1, 1, false));
 
-            ds = DataManager.LoadEngagement(ds);
-            Assert.True(ds.Engagement.Single().IsClosed);
+            ds = DataManager.LoadEngagement(new EngagementDialogDataSet());
+            Assert.Equal(new[] { 1, 2 }, ds.Engagement.Select(r => r.Id).ToArray());
+            Assert.True(ds.Engagement.FindById(1).IsClosed);
+            Assert.Empty(ds.Engagement.FindById(2).GetEngagementItemRows());
+        }
+
+        [Fact]
+        public void ExpiredTrialLocksLoanRepeatingAndCostPie()
+        {
+            SettingDataSet.SettingsRow settings = DataManager.LoadSettings();
+            settings.LicenceId = Convert.ToDouble(DateTime.Today.AddDays(-31).ToString("yyyyMMdd")) * 5;
+            settings.Table.DataSet.WriteXml(Path.Combine(dir, "Settings.xml"), XmlWriteMode.WriteSchema);
+            DateTime month = new DateTime(DateTime.Today.Year, DateTime.Today.Month, 1);
+            Book(month, 300000, 0, 1);
+            Book(month, 0, 12000, 2);
+
+            using (BudgetDialog dlg = new BudgetDialog())
+            {
+                Field(dlg, "forcedClosing").SetValue(dlg, true);
+                dlg.Show();
+                Application.DoEvents();
+
+                Assert.False(((TabPage)Field(dlg, "loanPage").GetValue(dlg)).Enabled);
+                Assert.False(((TabPage)Field(dlg, "repeatItemsPage").GetValue(dlg)).Enabled);
+                Assert.False(((ToolStripButton)Field(dlg, "showPieOutDiagramBtn").GetValue(dlg)).Enabled);
+                Call(dlg, "pieChartBtn_Click", dlg, EventArgs.Empty);
+                object pie = Field(dlg, "pieChart").GetValue(dlg);
+                var slices = (List<Tuple<string, decimal, Color>>)pie.GetType().BaseType.GetField("mSlices", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(pie);
+                Assert.Equal(new[] { 300000m }, slices.Select(s => s.Item2).ToArray());
+            }
         }
 
         [Fact]
