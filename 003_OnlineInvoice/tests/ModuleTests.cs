@@ -5,7 +5,7 @@ using Xunit;
 namespace OnlineInvoice.Tests
 {
     /// <summary>
-    /// What the host calls (settings, token, tax number, IsToUpload, status) and the rules of IsNavFinalized and the status mapping
+    /// What the host calls (settings, token, tax number, IsToUpload, invoice XML, status) and the rules of IsNavFinalized and the status mapping
     /// </summary>
     public class ModuleTests
     {
@@ -51,6 +51,18 @@ namespace OnlineInvoice.Tests
             Assert.Equal("-5", StandIns.Host("istoupload", "999", "27182810-2-43"));
             Assert.Equal("-1", StandIns.Host("istoupload", "102", "27182810-2-43"));
             Assert.Equal("0", StandIns.Host("istoupload", "103", "27182810-2-43"));
+        }
+
+        [Fact]
+        public void InvoiceXmlOfAForeignCurrencyInvoice()
+        {
+            StandIns.Product("CX");
+            string xml = StandIns.Host("xml", "402");
+            foreach (string amount in new[] { "lineNetAmountHUF>98875.00<", "lineVatAmountHUF>26696.25<", "lineGrossAmountNormalHUF>125571.25<",
+                                              "vatRateNetAmountHUF>98875.00<", "vatRateVatAmountHUF>26696.25<", "vatRateGrossAmountHUF>125571.25<",
+                                              "invoiceNetAmountHUF>98875.00<", "invoiceVatAmountHUF>26696.25<", "invoiceGrossAmountHUF>125571.25<",
+                                              "<productCodeValue>6202</productCodeValue>" })
+                Assert.Contains(amount, xml);
         }
 
         [Fact]

@@ -676,9 +676,7 @@ namespace OnlineInvoice
                     {
                         if (!item.IsSzJNull()) TETel.SzJ = item.SzJ.ToUpper();
                         else TETel.SzJ = "SzJ";
-                        // The product code is copied as stored, without the character filtering
-                        // applied by the other loaders.
-                        TETel.SzjSzam = item.SzjSzam; ;
+                        TETel.SzjSzam = Regex.Replace(item.SzjSzam, "[^A-Za-z0-9 _]", "");
                     }
                 }
 
@@ -1908,11 +1906,9 @@ namespace OnlineInvoice
                     lineNetAmountData.AppendChild(lineNetAmount_1);
 
                     XmlElement lineNetAmountHUF_1 = document.CreateElement(string.Empty, "lineNetAmountHUF", string.Empty);
-                    // The HUF line amounts are the document-currency amount multiplied by
-                    // frow.Arfolyam and rounded to 2 decimals. For example, a net of 100.00 at a
-                    // rate of 390.5 gives 39050.00. The gross HUF amount below and all summary HUF
-                    // amounts are not multiplied by the rate, so they equal the document-currency
-                    // figures.
+                    // The HUF amounts, here and in the summary, are the document-currency amount
+                    // multiplied by frow.Arfolyam and rounded to 2 decimals. For example, a net of
+                    // 100.00 at a rate of 390.5 gives 39050.00.
                     XmlText lineNetAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaTetel_1.Netto * frow.Arfolyam, 2)));
                     lineNetAmountHUF_1.AppendChild(lineNetAmountHUF_1_text);
                     lineNetAmountData.AppendChild(lineNetAmountHUF_1);
@@ -1974,10 +1970,8 @@ namespace OnlineInvoice
                     lineGrossAmountNormal_1.AppendChild(lineGrossAmountNormal_1_text);
                     lineGrossAmountData_1.AppendChild(lineGrossAmountNormal_1);
 
-                    // lineGrossAmountNormalHUF uses the gross amount without the exchange rate. It
-                    // differs from the net and VAT HUF values whenever Arfolyam is not 1.
                     XmlElement lineGrossAmountNormalForint = document.CreateElement(string.Empty, "lineGrossAmountNormalHUF", string.Empty);
-                    XmlText lineGrossAmountNormalForint_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaTetel_1.Brutto, 2)));
+                    XmlText lineGrossAmountNormalForint_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaTetel_1.Brutto * frow.Arfolyam, 2)));
                     lineGrossAmountNormalForint.AppendChild(lineGrossAmountNormalForint_text);
                     lineGrossAmountData_1.AppendChild(lineGrossAmountNormalForint);
                     lineAmountsNormal_1.AppendChild(lineGrossAmountData_1);
@@ -2024,7 +2018,7 @@ namespace OnlineInvoice
                     vatRateNetData_1.AppendChild(vatRateNetAmount_1);
 
                     XmlElement vatRateNetAmounttHUF = document.CreateElement(string.Empty, "vatRateNetAmountHUF", string.Empty);
-                    XmlText vatRateNetAmounttHUF_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaAfa_1.Netto, 2)));
+                    XmlText vatRateNetAmounttHUF_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaAfa_1.Netto * frow.Arfolyam, 2)));
                     vatRateNetAmounttHUF.AppendChild(vatRateNetAmounttHUF_text);
                     vatRateNetData_1.AppendChild(vatRateNetAmounttHUF);
                     summaryByVatRate_1.AppendChild(vatRateNetData_1);
@@ -2038,7 +2032,7 @@ namespace OnlineInvoice
                     vatRateVatData_1.AppendChild(vatRateVatAmount_1);
 
                     XmlElement vatRateVatAmountHUF_1 = document.CreateElement(string.Empty, "vatRateVatAmountHUF", string.Empty);
-                    XmlText vatRateVatAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaAfa_1.Afa, 2)));
+                    XmlText vatRateVatAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaAfa_1.Afa * frow.Arfolyam, 2)));
                     vatRateVatAmountHUF_1.AppendChild(vatRateVatAmountHUF_1_text);
                     vatRateVatData_1.AppendChild(vatRateVatAmountHUF_1);
 
@@ -2055,7 +2049,7 @@ namespace OnlineInvoice
                     vatRateGrossData_1.AppendChild(vatRateGrossAmount_1);
 
                     XmlElement vatRateGrossAmountHUF_1 = document.CreateElement(string.Empty, "vatRateGrossAmountHUF", string.Empty);
-                    XmlText vatRateGrossAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round(szamlaAfa_1.Netto + szamlaAfa_1.Afa, 2)));
+                    XmlText vatRateGrossAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round((szamlaAfa_1.Netto + szamlaAfa_1.Afa) * frow.Arfolyam, 2)));
                     vatRateGrossAmountHUF_1.AppendChild(vatRateGrossAmountHUF_1_text);
                     vatRateGrossData_1.AppendChild(vatRateGrossAmountHUF_1);
 
@@ -2074,10 +2068,8 @@ namespace OnlineInvoice
                 invoiceNetAmount_1.AppendChild(invoiceNetAmount_1_text);
                 summaryNormal_1.AppendChild(invoiceNetAmount_1);
 
-                // The invoice-level HUF totals repeat the document-currency totals and are not
-                // converted by Arfolyam.
                 XmlElement invoiceNetAmountHUF = document.CreateElement(string.Empty, "invoiceNetAmountHUF", string.Empty);
-                XmlText invoiceNetAmountHUF_text = document.CreateTextNode(DecimalToString(Math.Round(frow.Netto, 2)));
+                XmlText invoiceNetAmountHUF_text = document.CreateTextNode(DecimalToString(Math.Round(frow.Netto * frow.Arfolyam, 2)));
                 invoiceNetAmountHUF.AppendChild(invoiceNetAmountHUF_text);
                 summaryNormal_1.AppendChild(invoiceNetAmountHUF);
 
@@ -2087,7 +2079,7 @@ namespace OnlineInvoice
                 summaryNormal_1.AppendChild(invoiceVatAmount_1);
 
                 XmlElement invoiceVatAmountHUF_1 = document.CreateElement(string.Empty, "invoiceVatAmountHUF", string.Empty);
-                XmlText invoiceVatAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round(frow.Afa, 2)));
+                XmlText invoiceVatAmountHUF_1_text = document.CreateTextNode(DecimalToString(Math.Round(frow.Afa * frow.Arfolyam, 2)));
                 invoiceVatAmountHUF_1.AppendChild(invoiceVatAmountHUF_1_text);
                 summaryNormal_1.AppendChild(invoiceVatAmountHUF_1);
 
@@ -2103,7 +2095,7 @@ namespace OnlineInvoice
                 summaryGrossData_1.AppendChild(invoiceGrossAmount_1);
 
                 XmlElement invoiceGrossAmountHUF = document.CreateElement(string.Empty, "invoiceGrossAmountHUF", string.Empty);
-                XmlText invoiceGrossAmountHUF_text = document.CreateTextNode(DecimalToString(Math.Round(frow.Brutto, 2)));
+                XmlText invoiceGrossAmountHUF_text = document.CreateTextNode(DecimalToString(Math.Round(frow.Brutto * frow.Arfolyam, 2)));
                 invoiceGrossAmountHUF.AppendChild(invoiceGrossAmountHUF_text);
                 summaryGrossData_1.AppendChild(invoiceGrossAmountHUF);
 
