@@ -66,6 +66,22 @@ namespace OnlineInvoice.Tests
         }
 
         [Fact]
+        public void InvoiceXmlOfALineWithACategoryAndNoProductCode()
+        {
+            StandIns.Product("SG");
+            StandIns.Execute("INSERT INTO sg_szamlatetel (szamlaid, szjszam, szj, megnevezes, mennyiseg, megys, egysegar, netto, afakulcs, afa, brutto) " +
+                             "VALUES (@p0, NULL, 'vtsz', 'Kiszállás', 1, 'alkalom', 0, 0, 27, 0, 0)", 105);
+            try
+            {
+                Assert.Contains("<lineDescription>Kiszállás</lineDescription>", StandIns.Host("xml", "105"));
+            }
+            finally
+            {
+                StandIns.Execute("DELETE FROM sg_szamlatetel WHERE szamlaid = @p0 AND szjszam IS NULL", 105);
+            }
+        }
+
+        [Fact]
         public void IsNavFinalizedRefusals()
         {
             StandIns.Queue("MP", 205, "MP-2025/0005");

@@ -350,9 +350,7 @@ namespace OnlineInvoice
             {
                 TETel = invoiceXmlDataSet.SzamlaTetel.NewSzamlaTetelRow();
 
-                // Here the guard tests SzJ rather than SzjSzam, so a null SzjSzam with a non-null
-                // SzJ reaches SzjSzam.Length.
-                if (!item.IsSzJNull())
+                if (!item.IsSzjSzamNull())
                 {
                     if (item.SzjSzam.Length > 0)
                     {
