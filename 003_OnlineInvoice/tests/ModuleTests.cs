@@ -47,10 +47,10 @@ namespace OnlineInvoice.Tests
         {
             StandIns.Product("SG");
             Assert.Equal("-10", StandIns.Host("istoupload", "103", ""));
-            Assert.Equal("-11", StandIns.Host("istoupload", "103", "87654321-2-13"));
-            Assert.Equal("-5", StandIns.Host("istoupload", "999", "27182810-2-43"));
-            Assert.Equal("-1", StandIns.Host("istoupload", "102", "27182810-2-43"));
-            Assert.Equal("0", StandIns.Host("istoupload", "103", "27182810-2-43"));
+            Assert.Equal("-11", StandIns.Host("istoupload", "103", "27182810-2-43"));
+            Assert.Equal("-5", StandIns.Host("istoupload", "999", "87654321-2-13"));
+            Assert.Equal("-1", StandIns.Host("istoupload", "102", "87654321-2-13"));
+            Assert.Equal("0", StandIns.Host("istoupload", "103", "87654321-2-13"));
         }
 
         [Fact]

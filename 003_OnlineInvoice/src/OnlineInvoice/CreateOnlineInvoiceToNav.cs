@@ -196,7 +196,7 @@ namespace OnlineInvoice{
 
         /// <summary>
         /// Returns 0 only when the invoice's VAT reaches the configured limit; -3 means no
-        /// internet, -10 an empty tax number, -11 a buyer the service reports as a valid taxpayer,
+        /// internet, -10 an empty tax number, -11 a buyer the service reports as not a valid taxpayer,
         /// -5 no invoice row for pSzamlaId, -6 an unknown product, and -1 every other case.
         /// </summary>
         public static int IsToUpload(int pSzamlaId,string pTaxNumber,SqlConnection pConnection){
@@ -211,7 +211,7 @@ namespace OnlineInvoice{
             XDocument xDocument=XDocument.Parse(strSoapData);
             string s=xDocument.ToString();
             request.Send(strSoapData);
-            if(!string.IsNullOrEmpty(request.response) &&  request.isValidTaxpayer) return -11;
+            if(!string.IsNullOrEmpty(request.response) &&  !request.isValidTaxpayer) return -11;
 
             SettingsValue settingsValue=new SettingsValue();
             settingsValue.Load();
