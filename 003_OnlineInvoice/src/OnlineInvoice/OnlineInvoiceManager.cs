@@ -689,8 +689,8 @@ namespace OnlineInvoice
                         // GetName returns null for a code not defined in BusinessResultCodeType,
                         // which leaves that line with an empty value.
                         hibauzenet += "ValidationResult --> " + Enum.GetName(typeof(OnlineSzamla.BusinessResultCodeType), error.validationResultCode) + Environment.NewLine;
-                        hibauzenet += "Validationmessage --> " + generalerror.result.funcCode + Environment.NewLine;
-                        hibauzenet += "FuncCode --> " + error.message + Environment.NewLine;
+                        hibauzenet += "Validationmessage --> " + error.message + Environment.NewLine;
+                        hibauzenet += "FuncCode --> " + generalerror.result.funcCode + Environment.NewLine;
                     }
             return hibauzenet;
         }
