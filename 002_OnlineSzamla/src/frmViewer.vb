@@ -497,10 +497,9 @@ Public Class frmViewer
             ' "Invoice" selected becomes "Invoice.Header.Amount : 12". If the selected node is a
             ' root, IndexOf returns -1 and the whole path is kept.
             nodepath = nodepath.Substring(nodepath.IndexOf("." + TreeView1.SelectedNode.Text + ".") + 1)
-            ' Left keeps the characters up to the position of " : " plus one, so
-            ' "Invoice.Header.Amount : 12" is stored as "Invoice.Header.Amount " with the space
-            ' before the colon.
-            If nodepath.IndexOf(" : ") > 0 Then nodepath = Strings.Left(nodepath, nodepath.IndexOf(" : ") + 1)
+            ' Left keeps the characters before " : ", so "Invoice.Header.Amount : 12" is stored
+            ' as "Invoice.Header.Amount".
+            If nodepath.IndexOf(" : ") > 0 Then nodepath = Strings.Left(nodepath, nodepath.IndexOf(" : "))
             ' A path already in the table is not added again, so repeated elements collapse into
             ' one row. The lookup scans every row on each insert.
             Dim exists As Boolean = dt.AsEnumerable().Where(Function(x) x.Field(Of String)("QualifyedPath").Equals(nodepath)).Count > 0

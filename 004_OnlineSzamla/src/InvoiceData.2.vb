@@ -171,10 +171,10 @@ Public Class InvoiceData
         Select Case operation
             Case ManageInvoiceOperationType.STORNO
                 CType(invcMT.Items(0), InvoiceType).invoiceReference = New InvoiceReferenceType
-                ' Taken from column cebizszam of the first header row. The modification index is
-                ' fixed at 3.
+                ' Taken from column cebizszam of the first header row. The storno is the first
+                ' modifying document of that invoice, so its modification index is 1.
                 CType(invcMT.Items(0), InvoiceType).invoiceReference.originalInvoiceNumber = ds.Tables(0).Rows(0).Item("cebizszam")
-                CType(invcMT.Items(0), InvoiceType).invoiceReference.modificationIndex = 3
+                CType(invcMT.Items(0), InvoiceType).invoiceReference.modificationIndex = 1
                 CType(invcMT.Items(0), InvoiceType).invoiceReference.modifyWithoutMaster = False
 
         End Select
