@@ -208,6 +208,7 @@ Public Class SzlaQueryInvoiceChainDigestRequest
                 stringBuilder.Append([Enum].GetName(GetType(PaymentMethodType), digest.paymentMethod) + delimiter)
                 stringBuilder.Append([Enum].GetName(GetType(InvoiceAppearanceType), digest.invoiceAppearance) + delimiter)
                 stringBuilder.Append([Enum].GetName(GetType(SourceType), digest.source) + delimiter)
+                stringBuilder.Append(digest.invoiceDeliveryDate.ToShortDateString + delimiter)
                 stringBuilder.Append(digest.currency + delimiter)
                 stringBuilder.Append(digest.invoiceNetAmount.ToString + delimiter)
                 stringBuilder.Append(digest.invoiceVatAmountHUF.ToString + delimiter)

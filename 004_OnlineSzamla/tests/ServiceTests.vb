@@ -159,6 +159,8 @@ Public Class ServiceTests
         Assert.Contains(number & ";CREATE;", chain)
         Assert.Contains(number & "-M;MODIFY;", chain)
         Assert.Contains(number & "-S;STORNO;", chain)
+        Dim rows = chain.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.All(rows, Sub(row) Assert.Equal(rows(0).Split(";"c).Length, row.Split(";"c).Length))
     End Sub
 
     <Fact>
