@@ -55,19 +55,26 @@ namespace NavService
             if (Sha3(signed) != Store.Find(request, "requestSignature"))
                 return Error(requestId, 401, "INVALID_REQUEST_SIGNATURE", "Helytelen kérés aláírás");
 
-            switch (operation)
+            try
             {
-                case "tokenExchange": return TokenExchange(requestId, user);
-                case "manageInvoice": return Manage(request, requestId, user, false);
-                case "manageAnnulment": return Manage(request, requestId, user, true);
-                case "queryTransactionStatus": return QueryTransactionStatus(request, requestId, user);
-                case "queryTransactionList": return QueryTransactionList(request, requestId, user);
-                case "queryInvoiceData": return QueryInvoice(request, requestId, user, false);
-                case "queryInvoiceCheck": return QueryInvoice(request, requestId, user, true);
-                case "queryInvoiceDigest": return QueryInvoiceDigest(request, requestId, user);
-                case "queryInvoiceChainDigest": return QueryInvoiceChainDigest(request, requestId, user);
-                case "queryTaxpayer": return QueryTaxpayer(request, requestId);
-                default: return Exception("Ismeretlen művelet: " + operation);
+                switch (operation)
+                {
+                    case "tokenExchange": return TokenExchange(requestId, user);
+                    case "manageInvoice": return Manage(request, requestId, user, false);
+                    case "manageAnnulment": return Manage(request, requestId, user, true);
+                    case "queryTransactionStatus": return QueryTransactionStatus(request, requestId, user);
+                    case "queryTransactionList": return QueryTransactionList(request, requestId, user);
+                    case "queryInvoiceData": return QueryInvoice(request, requestId, user, false);
+                    case "queryInvoiceCheck": return QueryInvoice(request, requestId, user, true);
+                    case "queryInvoiceDigest": return QueryInvoiceDigest(request, requestId, user);
+                    case "queryInvoiceChainDigest": return QueryInvoiceChainDigest(request, requestId, user);
+                    case "queryTaxpayer": return QueryTaxpayer(request, requestId);
+                    default: return Exception("Ismeretlen művelet: " + operation);
+                }
+            }
+            catch (Exception e) when (e is FormatException || e is ArgumentException || e is OverflowException)
+            {
+                return Error(requestId, 400, "INVALID_REQUEST", "A kérés nem értelmezhető: " + e.Message);
             }
         }
 
