@@ -398,6 +398,7 @@ namespace Cobra.Custom
         private void deleteBtn_Click(object sender, EventArgs e)
         {
             if (DataGrid == null || DataGrid.CurrentRow == null || DataGrid.CurrentRow.IsNewRow) return;
+            DataGrid.EndEdit();
             BindingSource source = DataGrid.DataSource as BindingSource;
             if (source != null)
                 source.RemoveAt(DataGrid.CurrentRow.Index);
@@ -508,6 +509,8 @@ namespace Cobra.Custom
             {
                 e.Cancel = true;
                 SelectAll();
+                // Not passed on: a binding would write the old value back and clear the cancel.
+                return;
             }
             base.OnValidating(e);
         }
