@@ -55,12 +55,7 @@ namespace SqlServer
         {
             string s = statement;
             s = Regex.Replace(s, @"(\[?\w+\]?\.)?\[?dbo\]?\.(?=[\[\w])", "", Options);
-            s = Regex.Replace(s, @"\bGETDATE\s*\(\s*\)", "strftime('%Y-%m-%d %H:%M:%f','now','localtime')", Options);
-            s = Regex.Replace(s, @"\bSCOPE_IDENTITY\s*\(\s*\)|@@IDENTITY\b", "last_insert_rowid()", Options);
-            s = Regex.Replace(s, @"\bISNULL\s*\(", "IFNULL(", Options);
             s = Regex.Replace(s, @"\(\s*MAX\s*\)", "(-1)", Options);
-            s = Regex.Replace(s, @"\bN'", "'", Options);
-            s = Regex.Replace(s, @"\b(NON)?CLUSTERED\b|\bON\s+\[PRIMARY\]", "", Options);
             Regex identity = new Regex(@"\b(BIG|SMALL)?INT(EGER)?\s+IDENTITY\b(\s*\(\s*\d+\s*,\s*\d+\s*\))?", Options);
             if (identity.IsMatch(s))
             {
@@ -68,9 +63,6 @@ namespace SqlServer
                 s = Regex.Replace(s, @"(CONSTRAINT\s+\S+\s+)?PRIMARY\s+KEY", "", Options);
                 s = identity.Replace(s, "INTEGER PRIMARY KEY AUTOINCREMENT");
             }
-            Match top = Regex.Match(s, @"^(\s*SELECT\s+(DISTINCT\s+)?)TOP\s*\(?\s*(\d+)\s*\)?", Options);
-            if (top.Success)
-                s = top.Groups[1].Value + s.Substring(top.Length) + " LIMIT " + top.Groups[3].Value;
             return s;
         }
     }
