@@ -20,6 +20,7 @@ namespace Cobra.Base
     public static class CMessageBox
     {
         public static string MsgErrNotNull = "A kötelező adatok nincsenek kitöltve!";
+        internal const string MsgErrValue = "Hibás adat: egy mező értéke nem értelmezhető.";
 
         public static void Warning(string pText)
         {
@@ -222,6 +223,11 @@ namespace Cobra.Base
             StopBtn = AddButton("Leállít", 2, StopBtn_Click);
             AcceptButton = OkBtn;
             CancelButton = CancelBtn;
+            // Mégse and Leállít work while a field refuses its text (Mono validates unless the whole path to the button skips it).
+            CancelBtn.CausesValidation = false;
+            StopBtn.CausesValidation = false;
+            ButtonsPanel.CausesValidation = false;
+            FunctionPanel.CausesValidation = false;
             MinimizeBox = false;
             ShowInTaskbar = false;
         }
@@ -247,7 +253,7 @@ namespace Cobra.Base
         {
             if (!ValidateChildren())
             {
-                CMessageBox.Warning(this, "Hibás adat: egy mező értéke nem értelmezhető.");
+                CMessageBox.Warning(this, CMessageBox.MsgErrValue);
                 return;
             }
             try

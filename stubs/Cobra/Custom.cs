@@ -443,6 +443,7 @@ namespace Cobra.Custom
     public abstract class EditBase : TextBox
     {
         private readonly CField mField;
+        private bool mWarning;
 
         protected EditBase(CField pField)
         {
@@ -509,6 +510,13 @@ namespace Cobra.Custom
             {
                 e.Cancel = true;
                 SelectAll();
+                // Said once per click, Tab or Enter that leaves the box (Mono validates a clicked text box twice), after focus settles.
+                // OK's and closing's ValidateChildren leave this the active control: OK says it itself, closing stays silent.
+                if (!mWarning && GetContainerControl().ActiveControl != this)
+                {
+                    mWarning = true;
+                    BeginInvoke((MethodInvoker)(() => { Cobra.Base.CMessageBox.Warning(FindForm(), Cobra.Base.CMessageBox.MsgErrValue); mWarning = false; }));
+                }
                 // Not passed on: a binding would write the old value back and clear the cancel.
                 return;
             }
