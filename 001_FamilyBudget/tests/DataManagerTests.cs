@@ -200,12 +200,19 @@ namespace FamilyBudget.Tests
             DataManager.LoadSettings();
             DataManager.LoadColumn(new BookingColumnDataSet());
             Book(DateTime.Today, 1000, 0, 1);
+            DataManagerDataSet paths = new DataManagerDataSet();
+            DataManagerDataSet.DataPathRow path = paths.DataPath.NewDataPathRow();
+            path.Name = "Lokális";
+            path.DatabasePath = dir;
+            path.BackupPath = backup;
+            paths.DataPath.AddDataPathRow(path);
+            paths.WriteXml(Path.Combine(dir, "DataPath.xml"), XmlWriteMode.WriteSchema);
             using (BudgetDialog dlg = new BudgetDialog())
             {
                 Call(dlg, "LoadDatasets");
-                Call(dlg, "SaveXmlFiles", dir, backup);
+                Call(dlg, "ExecuteBackup");
                 Thread.Sleep(1100);
-                Call(dlg, "SaveXmlFiles", dir, backup);
+                Call(dlg, "ExecuteBackup");
             }
             Assert.Equal(16, Directory.GetFiles(backup).Length);
 

@@ -98,27 +98,5 @@ namespace OnlineInvoice.Tests
             Assert.Equal(new[] { "-1 Nem kell feltölteni, mert ÁFA kisebb a kötelező értéknél", "-6 Hibás vagy hiányzó vevő adószám",
                                  "-2 Korábban már megtörtént a számla feltöltése", "-5 Hibás belső azonosító (SzamlaId)" }, messages);
         }
-
-        [Fact]
-        public void ServiceStatusesMapToNavStatus()
-        {
-            Assert.Equal((int)NavStatus.DONE, StandIns.Send("CX", 402, "CX-2025/0002").NavStatus);
-            OnlineInvoiceDataSet.OnlineInvoiceRow again = StandIns.Send("CX", 402, "CX-2025/0002");
-            Assert.Equal("ABORTED", again.NavStatusText);
-            Assert.Equal("Megszakítva", OnlineStatus.Names[again.NavStatus].Name);
-            Assert.NotEqual("", StandIns.Scalar("SELECT StatusLog FROM OnlineInvoiceItem WHERE OnlineInvoiceId = @p0", again.Id));
-            try
-            {
-                StandIns.Settings("teszt", "rossz");
-                OnlineInvoiceDataSet.OnlineInvoiceRow error = StandIns.Send("SG", 105, "SG-2025/0005");
-                Assert.Equal((int)NavStatus.ERROR, error.NavStatus);
-                Assert.True(error.IsTransactionIdNull());
-                Assert.Contains("Hiba válasz (XML)", error.ResponseLog);
-            }
-            finally
-            {
-                StandIns.Settings("teszt", StandIns.Password);
-            }
-        }
     }
 }

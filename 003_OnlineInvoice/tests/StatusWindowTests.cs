@@ -62,7 +62,7 @@ namespace OnlineInvoice.Tests
         {
             StandIns.Queue("SG", 901, "DEL-1");
             StandIns.Queue("SG", 902, "DEL-2");
-            StandIns.Execute("UPDATE OnlineInvoice SET TransactionId = 'T902' WHERE SzamlaId = 902");
+            StandIns.Execute("UPDATE OnlineInvoice SET TransactionId = @p0 WHERE SzamlaId = @p1", "T902", 902);
             List<string> boxes = StandIns.OnForm("SG", form =>
             {
                 foreach (int id in new[] { 902, 901 })
@@ -73,8 +73,8 @@ namespace OnlineInvoice.Tests
             });
             Assert.Equal("Csak még online nem feladott számla (nincs Trakzakció ID) törölhető.", boxes[0]);
             Assert.StartsWith("A tétel törölve.", boxes.Last());
-            Assert.Equal(0L, Convert.ToInt64(StandIns.Scalar("SELECT COUNT(*) FROM OnlineInvoice WHERE SzamlaId = 901")));
-            Assert.Equal(1L, Convert.ToInt64(StandIns.Scalar("SELECT COUNT(*) FROM OnlineInvoice WHERE SzamlaId = 902")));
+            Assert.Equal(0L, Convert.ToInt64(StandIns.Scalar("SELECT COUNT(*) FROM OnlineInvoice WHERE SzamlaId = @p0", 901)));
+            Assert.Equal(1L, Convert.ToInt64(StandIns.Scalar("SELECT COUNT(*) FROM OnlineInvoice WHERE SzamlaId = @p0", 902)));
         }
 
         [Fact]
@@ -82,7 +82,7 @@ namespace OnlineInvoice.Tests
         {
             StandIns.Queue("SG", 911, "FLT-1");
             StandIns.Queue("SG", 912, "FLT-2");
-            StandIns.Execute("UPDATE OnlineInvoice SET NavStatus = 2 WHERE SzamlaId = 912");
+            StandIns.Execute("UPDATE OnlineInvoice SET NavStatus = @p0 WHERE SzamlaId = @p1", 2, 912);
             List<string> found = new List<string>();
             StandIns.OnForm("SG", form =>
             {

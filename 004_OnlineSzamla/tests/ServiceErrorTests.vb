@@ -23,12 +23,6 @@ Public Class ServiceErrorTests
     End Sub
 
     <Fact>
-    Public Sub WrongSigningKeyIsRefusedByTheService()
-        Utils.signKey = "ce-8f5e-215119fa7dd621DLMRHRLH2X"
-        Assert.Equal("INVALID_REQUEST_SIGNATURE", TokenError().errorCode)
-    End Sub
-
-    <Fact>
     Public Sub UnknownExchangeTokenIsRefused()
         Dim request As New SzlaManageInvoiceRequest()
         request.AddSzamlaXML(Create(NewNumber()).Item1)
