@@ -333,7 +333,7 @@ namespace Cobra.Base
         }
 
         /// <summary>
-        /// The browser's own connection, from ConnectionManager unless one is given.
+        /// The browser's own connection, from ConnectionManager.
         /// </summary>
         public SqlConnection Connection
         {
@@ -342,7 +342,6 @@ namespace Cobra.Base
                 if (mConnection == null) mConnection = ConnectionManager.GetSqlConnection();
                 return mConnection;
             }
-            set { mConnection = value; }
         }
 
         protected override void OnLoad(EventArgs e)

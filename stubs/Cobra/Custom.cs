@@ -14,12 +14,11 @@ namespace Cobra.Custom
 {
     /// <summary>
     /// Read-only record grid. Double-click or Enter selects (RecSelectCommand) or else opens the
-    /// record; Insert, Delete and F5 raise their commands as the Show* flags allow. The
-    /// BrowserToolStrip bound to the grid raises the same commands.
+    /// record. The BrowserToolStrip bound to the grid raises its commands as the Show* flags allow.
     /// </summary>
     public class CBrowserGrid : DataGridView
     {
-        private bool mShowDelete = true, mShowInsert = true, mShowOpen = true, mShowOpenMulti, mShowRefresh = true, mDataExport = true;
+        private bool mShowDelete = true, mShowInsert = true, mShowOpen = true, mShowOpenMulti, mShowRefresh = true;
 
         public CBrowserGrid()
         {
@@ -43,7 +42,7 @@ namespace Cobra.Custom
         public bool ShowOpen { get { return mShowOpen; } set { mShowOpen = value; OnCommandsChanged(); } }
         public bool ShowOpenMulti { get { return mShowOpenMulti; } set { mShowOpenMulti = value; OnCommandsChanged(); } }
         public bool ShowRefresh { get { return mShowRefresh; } set { mShowRefresh = value; OnCommandsChanged(); } }
-        public bool DataExport { get { return mDataExport; } set { mDataExport = value; OnCommandsChanged(); } }
+        public bool DataExport { get; set; }
 
         public bool ClipboardCopy
         {
@@ -90,9 +89,6 @@ namespace Cobra.Custom
             switch (e.KeyCode)
             {
                 case Keys.Enter: if (CurrentRow != null) RaiseSelect(); break;
-                case Keys.Insert: RaiseInsert(); break;
-                case Keys.Delete: if (CurrentRow != null) RaiseDelete(); break;
-                case Keys.F5: RaiseRefresh(); break;
                 default: base.OnKeyDown(e); return;
             }
             e.Handled = true;
@@ -112,37 +108,6 @@ namespace Cobra.Custom
                 info.Append(cell.OwningColumn.HeaderText).Append(": ").Append(Convert.ToString(cell.FormattedValue));
             }
             return info.ToString();
-        }
-
-        /// <summary>
-        /// Saves the visible columns of every row as a semicolon separated file.
-        /// </summary>
-        internal void ExportData()
-        {
-            using (SaveFileDialog dialog = new SaveFileDialog())
-            {
-                dialog.Filter = "CSV (*.csv)|*.csv";
-                if (dialog.ShowDialog(FindForm()) != DialogResult.OK) return;
-                StringBuilder csv = new StringBuilder();
-                AppendCsvLine(csv, col => col.HeaderText);
-                foreach (DataGridViewRow row in Rows)
-                {
-                    AppendCsvLine(csv, col => Convert.ToString(row.Cells[col.Index].FormattedValue));
-                }
-                File.WriteAllText(dialog.FileName, csv.ToString(), Encoding.UTF8);
-            }
-        }
-
-        private void AppendCsvLine(StringBuilder pCsv, Func<DataGridViewColumn, string> pText)
-        {
-            string separator = string.Empty;
-            foreach (DataGridViewColumn column in Columns)
-            {
-                if (!column.Visible || column is DataGridViewImageColumn) continue;
-                pCsv.Append(separator).Append('"').Append(pText(column).Replace("\"", "\"\"")).Append('"');
-                separator = ";";
-            }
-            pCsv.AppendLine();
         }
     }
 
@@ -248,7 +213,7 @@ namespace Cobra.Custom
             set
             {
                 mDisplayFormat = value;
-                DefaultCellStyle.Format = CDateTimeField.FormatString(value);
+                DefaultCellStyle.Format = value == CDateTimeField.DisplayFormats.k ? "yyyy.MM.dd HH:mm" : "yyyy.MM.dd";
             }
         }
     }
@@ -286,13 +251,13 @@ namespace Cobra.Custom
     }
 
     /// <summary>
-    /// Buttons for new, open, open-many, delete, refresh and export that raise the bound
+    /// Buttons for new, open, open-many, delete and refresh that raise the bound
     /// grid's commands; each shows as the grid's flags allow.
     /// </summary>
     public class BrowserToolStrip : ToolStrip, ISupportInitialize
     {
         private CBrowserGrid mGrid;
-        private ToolStripButton insertBtn, openBtn, openMultiBtn, deleteBtn, refreshBtn, exportBtn;
+        private ToolStripButton insertBtn, openBtn, openMultiBtn, deleteBtn, refreshBtn;
 
         public BrowserToolStrip()
         {
@@ -301,8 +266,7 @@ namespace Cobra.Custom
             openMultiBtn = Glyphs.Button("Sorozatos megnyitás", "»»", (s, e) => { if (mGrid != null) mGrid.RaiseOpenMulti(); });
             deleteBtn = Glyphs.Button("Törlés", "×", (s, e) => { if (mGrid != null) mGrid.RaiseDelete(); });
             refreshBtn = Glyphs.Button("Frissítés", "↻", (s, e) => { if (mGrid != null) mGrid.RaiseRefresh(); });
-            exportBtn = Glyphs.Button("Exportálás", "↓", (s, e) => { if (mGrid != null) mGrid.ExportData(); });
-            Items.AddRange(new ToolStripItem[] { insertBtn, openBtn, openMultiBtn, deleteBtn, refreshBtn, exportBtn });
+            Items.AddRange(new ToolStripItem[] { insertBtn, openBtn, openMultiBtn, deleteBtn, refreshBtn });
             UpdateButtons(this, EventArgs.Empty);
         }
 
@@ -325,7 +289,6 @@ namespace Cobra.Custom
             openMultiBtn.Visible = mGrid != null && mGrid.ShowOpenMulti;
             deleteBtn.Visible = mGrid != null && mGrid.ShowDelete;
             refreshBtn.Visible = mGrid != null && mGrid.ShowRefresh;
-            exportBtn.Visible = mGrid != null && mGrid.DataExport;
         }
 
         public void BeginInit()
@@ -465,8 +428,6 @@ namespace Cobra.Custom
             }
         }
 
-        public event EventHandler ValueChanged;
-
         /// <summary>
         /// Raised when the user has changed the value and left the box or pressed Enter.
         /// </summary>
@@ -481,10 +442,8 @@ namespace Cobra.Custom
 
         private void SetValue(object pValue)
         {
-            bool changed = !Equals(mField.Value, pValue);
             mField.Value = pValue;
             Text = pValue == null ? string.Empty : FormatValue(pValue);
-            if (changed && ValueChanged != null) ValueChanged(this, EventArgs.Empty);
         }
 
         private bool CommitText()
@@ -540,7 +499,7 @@ namespace Cobra.Custom
 
         protected override string FormatValue(object pValue)
         {
-            return ((DateTime)pValue).ToString(CDateTimeField.FormatString(CDateTimeField.DisplayFormats.d), CultureInfo.InvariantCulture);
+            return ((DateTime)pValue).ToString("yyyy.MM.dd", CultureInfo.InvariantCulture);
         }
 
         protected override object ParseText(string pText)
@@ -611,7 +570,6 @@ namespace Cobra.Custom
         public SqlFilter.FilterTypes FilterType
         {
             get { return SelectedIndex < 0 ? SqlFilter.FilterTypes.Begins : (SqlFilter.FilterTypes)SelectedIndex; }
-            set { SelectedIndex = (int)value; }
         }
     }
 }

@@ -88,11 +88,6 @@ namespace Cobra.Util
             /// <summary>date and time: 2024.02.10 14:30</summary>
             k
         }
-
-        public static string FormatString(DisplayFormats pFormat)
-        {
-            return pFormat == DisplayFormats.k ? "yyyy.MM.dd HH:mm" : "yyyy.MM.dd";
-        }
     }
 
     public static class SqlFilter
