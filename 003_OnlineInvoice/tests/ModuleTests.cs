@@ -5,7 +5,7 @@ using Xunit;
 namespace OnlineInvoice.Tests
 {
     /// <summary>
-    /// What the host calls (settings, token, tax number, IsToUpload, invoice XML, status) and the rules of IsNavFinalized and the status mapping
+    /// What the host calls (settings, token, tax number, IsToUpload, invoice XML, status) and the rules of IsNavFinalized
     /// </summary>
     public class ModuleTests
     {

@@ -5,6 +5,8 @@ Imports OnlineSzamla
 
 Public Class InvoiceXmlTests
 
+    Private Shared ReadOnly ns As XNamespace = "http://schemas.nav.gov.hu/OSA/2.0/data"
+
     Private Shared Function InvoiceDataSet() As DataSet
         Dim ds As New DataSet
         ds.ReadXml(DataFile("Invoice.xml"))
@@ -18,7 +20,6 @@ Public Class InvoiceXmlTests
 
         Dim xml = XDocument.Parse(invoice.CreateInvoiceXML(InvoiceDataSet()))
 
-        Dim ns As XNamespace = "http://schemas.nav.gov.hu/OSA/2.0/data"
         Assert.Equal("Minta Kft.", xml.Descendants(ns + "supplierName").Single().Value)
         Assert.Equal({"Csavar", "Anya"}, xml.Descendants(ns + "lineDescription").Select(Function(e) e.Value))
         Assert.Equal({"1000", "500"}, xml.Descendants(ns + "lineNetAmount").Select(Function(e) e.Value))
@@ -32,7 +33,6 @@ Public Class InvoiceXmlTests
 
         Dim xml = XDocument.Parse(invoice.CreateInvoiceXML(InvoiceDataSet(), ManageInvoiceOperationType.STORNO))
 
-        Dim ns As XNamespace = "http://schemas.nav.gov.hu/OSA/2.0/data"
         Assert.Equal("SZ-2024-000", xml.Descendants(ns + "originalInvoiceNumber").Single().Value)
         Assert.Equal("1", xml.Descendants(ns + "modificationIndex").Single().Value)
     End Sub
@@ -55,7 +55,6 @@ Public Class InvoiceXmlTests
         invoice.LoadInvoiceDictionary(dictionaryFile)
         Dim xml = XDocument.Parse(invoice.CreateInvoiceXML(InvoiceDataSet()))
 
-        Dim ns As XNamespace = "http://schemas.nav.gov.hu/OSA/2.0/data"
         Assert.Equal("1500", xml.Descendants(ns + "invoiceNetAmount").Single().Value)
     End Sub
 
@@ -63,10 +62,10 @@ Public Class InvoiceXmlTests
     Public Sub CreateAnnulXmlReturnsAnnulmentOfFirstHeaderRow()
         Dim xml = XDocument.Parse(New InvoiceData().CreateAnnulXML(InvoiceDataSet()))
 
-        Dim ns As XNamespace = "http://schemas.nav.gov.hu/OSA/2.0/annul"
-        Assert.Equal(ns + "InvoiceAnnulment", xml.Root.Name)
-        Assert.Equal("SZ-2024-001", xml.Root.Element(ns + "annulmentReference").Value)
-        Assert.Equal("ERRATIC_DATA", xml.Root.Element(ns + "annulmentCode").Value)
+        Dim annul As XNamespace = "http://schemas.nav.gov.hu/OSA/2.0/annul"
+        Assert.Equal(annul + "InvoiceAnnulment", xml.Root.Name)
+        Assert.Equal("SZ-2024-001", xml.Root.Element(annul + "annulmentReference").Value)
+        Assert.Equal("ERRATIC_DATA", xml.Root.Element(annul + "annulmentCode").Value)
     End Sub
 
 End Class
