@@ -104,7 +104,9 @@ namespace OnlineInvoice.Tests
         [Fact]
         public void ShowsTheSentXmlAndTheLog()
         {
-            StandIns.Send("SG", 102, "SG-2025/0002");
+            OnlineInvoiceDataSet.OnlineInvoiceRow row = StandIns.Send("SG", 102, "SG-2025/0002");
+            StandIns.Execute("UPDATE OnlineInvoiceItem SET StatusLog = @p0 WHERE OnlineInvoiceId = @p1", "Tétel üzenete", row.Id);
+            StandIns.Queue("SG", 921, "LOG-1");
             List<string> shown = new List<string>();
             StandIns.OnForm("SG", form =>
             {
@@ -114,9 +116,13 @@ namespace OnlineInvoice.Tests
                     StandIns.Call(form, button);
                     shown.Add(StandIns.Field<TextBox>(form, "xmlTextBox").Text);
                 }
+                shown.Add(StandIns.Field<TextBox>(form, "errorCodeTextBox").Text);
+                StandIns.Select(form, "Browser", "SzamlaId", 921);
+                shown.Add(StandIns.Field<TextBox>(form, "errorCodeTextBox").Text);
             });
             Assert.Contains("<invoiceNumber>SG-2025/0002</invoiceNumber>", shown[0]);
             Assert.Contains("<invoiceStatus>DONE</invoiceStatus>", shown[1]);
+            Assert.Equal(new[] { "Tétel üzenete", "" }, shown.Skip(2));
         }
 
         [Fact]

@@ -26,6 +26,8 @@ namespace OnlineInvoice
             onlineInvoiceItemBindingSource.DataMember = "FK_OnlineInvoiceItem_OnlineInvoice";
             itemBrowser.DataSource = null;
             itemBrowser.DataSource = onlineInvoiceItemBindingSource;
+            // An empty list leaves the bound box as it was (the invoice row's text while the member was empty).
+            if (onlineInvoiceItemBindingSource.Count == 0) errorCodeTextBox.Text = string.Empty;
         }
     }
 }
