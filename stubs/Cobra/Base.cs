@@ -150,6 +150,33 @@ namespace Cobra.Base
 
         public bool ShowFormStateMenu { get; set; }
         public bool ShowSettingsBtn { get; set; }
+
+        // Mono measures its font wider (7/6 here) and scales the controls by it, but keeps a SplitContainer's
+        // SplitterDistance: a fixed first panel is widened by the same factor when the window loads.
+        private float mScaleWidth = 1;
+
+        protected override void ScaleControl(SizeF factor, BoundsSpecified specified)
+        {
+            mScaleWidth *= factor.Width;
+            base.ScaleControl(factor, specified);
+        }
+
+        protected override void OnLoad(EventArgs e)
+        {
+            WidenFixedPanels(this);
+            base.OnLoad(e);
+        }
+
+        private void WidenFixedPanels(Control pParent)
+        {
+            foreach (Control control in pParent.Controls)
+            {
+                SplitContainer split = control as SplitContainer;
+                if (split != null && split.FixedPanel == FixedPanel.Panel1 && split.Orientation == Orientation.Vertical)
+                    split.SplitterDistance = (int)Math.Round(split.SplitterDistance * mScaleWidth);
+                WidenFixedPanels(control);
+            }
+        }
     }
 
     /// <summary>
@@ -157,9 +184,8 @@ namespace Cobra.Base
     /// whose right side holds ButtonsPanel with the buttons. FilterPanel (above FunctionPanel)
     /// and SelectPanel (at the top) are the browser's.
     /// </summary>
-    public class PanelForm : Form
+    public class PanelForm : BaseForm
     {
-        protected Panel MainPanel;
         protected Panel DataPanel;
         protected Panel FunctionPanel;
         protected Panel FunctionSeparatorPanel;
@@ -167,7 +193,6 @@ namespace Cobra.Base
 
         public PanelForm()
         {
-            MainPanel = NewPanel("MainPanel", DockStyle.Fill);
             FunctionPanel = NewPanel("FunctionPanel", DockStyle.Bottom);
             FunctionPanel.Height = 39;
             FunctionSeparatorPanel = NewPanel("FunctionSeparatorPanel", DockStyle.Top);
@@ -180,7 +205,6 @@ namespace Cobra.Base
             FunctionPanel.Controls.Add(FunctionSeparatorPanel);
             MainPanel.Controls.Add(DataPanel);
             MainPanel.Controls.Add(FunctionPanel);
-            Controls.Add(MainPanel);
             StartPosition = FormStartPosition.CenterParent;
         }
 
