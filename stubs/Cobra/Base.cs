@@ -142,10 +142,16 @@ namespace Cobra.Base
 
         public BaseForm()
         {
-            MainPanel = new Panel();
-            MainPanel.Dock = DockStyle.Fill;
-            MainPanel.Name = "MainPanel";
+            MainPanel = NewPanel("MainPanel", DockStyle.Fill);
             Controls.Add(MainPanel);
+        }
+
+        protected static Panel NewPanel(string pName, DockStyle pDock)
+        {
+            Panel panel = new Panel();
+            panel.Name = pName;
+            panel.Dock = pDock;
+            return panel;
         }
 
         public bool ShowFormStateMenu { get; set; }
@@ -206,14 +212,6 @@ namespace Cobra.Base
             MainPanel.Controls.Add(DataPanel);
             MainPanel.Controls.Add(FunctionPanel);
             StartPosition = FormStartPosition.CenterParent;
-        }
-
-        protected static Panel NewPanel(string pName, DockStyle pDock)
-        {
-            Panel panel = new Panel();
-            panel.Name = pName;
-            panel.Dock = pDock;
-            return panel;
         }
 
         protected Button AddButton(string pText, int pIndex, EventHandler pClick)
