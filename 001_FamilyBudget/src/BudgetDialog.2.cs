@@ -222,7 +222,6 @@ namespace FamilyBudget
           monthlyChartPanel.Visible = true;
           GenerateChartValues();
         }
-        ShowPhotos();
         ShowExpectedSum();
 
         // The first row's id column is read as an int. The cell must hold a boxed int, otherwise

@@ -75,6 +75,12 @@ namespace FamilyBudget.Tests
             Book(month.AddMonths(-1), 0, 7000, 3);
             DataManager.DeleteColumnLogRow(3);
             Assert.Equal(new[] { 1, 2, 4 }, DataManager.LoadColumnLog(new BookingDialogDataSet()).ColumnLog.Select(r => r.Id).ToArray());
+            string photo = Path.Combine(dir, "photo.png");
+            using (Bitmap bitmap = new Bitmap(40, 30))
+                bitmap.Save(photo);
+            PhotosPathDataSet photos = new PhotosPathDataSet();
+            photos.PhotoPath.AddPhotoPathRow(photo);
+            DataManager.SavePhotoPath(photos);
 
             using (BudgetDialog dlg = new BudgetDialog())
             {
@@ -83,6 +89,8 @@ namespace FamilyBudget.Tests
                 Field(dlg, "startDate").SetValue(dlg, month);
                 Field(dlg, "endDate").SetValue(dlg, month.AddMonths(1).AddDays(-1));
                 Call(dlg, "Refill");
+                Assert.True(((Panel)Field(dlg, "monthlyChartPanel").GetValue(dlg)).Visible);
+                Assert.False(((Panel)Field(dlg, "photoPanel").GetValue(dlg)).Visible);
 
                 Assert.Equal(300000m, Field(dlg, "sumIn").GetValue(dlg));
                 Assert.Equal(12000m, Field(dlg, "sumOut").GetValue(dlg));
