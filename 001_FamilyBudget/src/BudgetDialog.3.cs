@@ -387,17 +387,23 @@ namespace FamilyBudget
                     // or less throws and is caught by the outer catch.
                     imageTimer.Interval = settingRow.TimerLoop * 1000;
 
-                    Image img = Image.FromFile(photosPathDataSet.PhotoPath.Rows[0][photosPathDataSet.PhotoPath.PathColumn].ToString());
+                    Image file = Image.FromFile(photosPathDataSet.PhotoPath.Rows[0][photosPathDataSet.PhotoPath.PathColumn].ToString());
 
-                    int width = img.Size.Width;
-                    int height = img.Size.Height;
+                    int width = file.Size.Width;
+                    int height = file.Size.Height;
 
                     // Images are stretched to the panel size taken at this moment, so a later
                     // resize of the panel is not reflected in the slides.
                     Size size = new Size(photoPanel.Width, photoPanel.Height);
 
-                    img = new Bitmap(img, size);
+                    Image img = new Bitmap(file, size);
+                    file.Dispose();
+                    Image previous = photoPanel.BackgroundImage;
                     photoPanel.BackgroundImage = img;
+                    if (previous != null)
+                    {
+                        previous.Dispose();
+                    }
                     photoPanel.BackgroundImageLayout = ImageLayout.Center;
                     imageTimer.Tick += delegate(object sender, EventArgs ex)
                     {
@@ -409,8 +415,11 @@ namespace FamilyBudget
                         // stays until the next tick.
                         try
                         {
-                            Image barcodimage = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row - 1][photosPathDataSet.PhotoPath.PathColumn].ToString());
-                            img = new Bitmap(barcodimage, size);
+                            using (Image barcodimage = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row - 1][photosPathDataSet.PhotoPath.PathColumn].ToString()))
+                            {
+                                img = new Bitmap(barcodimage, size);
+                            }
+                            photoPanel.BackgroundImage.Dispose();
                             photoPanel.BackgroundImage = img;
 
                             width = img.Size.Width;

@@ -42,12 +42,20 @@ namespace FamilyBudget
                 {
                     row = 0;
                 }
-                Image img = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row][photosPathDataSet.PhotoPath.PathColumn].ToString());
-                Size size = new Size(photoPanel.Width, photoPanel.Height);
-                // Stretches to the panel's exact size without keeping the aspect ratio, so an
-                // 800x600 photo in a 400x400 panel becomes 400x400.
-                img = new Bitmap(img, size);
+                Image img;
+                using (Image original = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row][photosPathDataSet.PhotoPath.PathColumn].ToString()))
+                {
+                    Size size = new Size(photoPanel.Width, photoPanel.Height);
+                    // Stretches to the panel's exact size without keeping the aspect ratio, so an
+                    // 800x600 photo in a 400x400 panel becomes 400x400.
+                    img = new Bitmap(original, size);
+                }
+                Image previous = photoPanel.BackgroundImage;
                 photoPanel.BackgroundImage = img;
+                if (previous != null)
+                {
+                    previous.Dispose();
+                }
                 photoPanel.BackgroundImageLayout = ImageLayout.Center;
                 // Advances after showing, so the next tick shows the following photo.
                 row++;
