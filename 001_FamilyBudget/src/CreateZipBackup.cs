@@ -52,7 +52,7 @@ namespace FamilyBudget
 
         public static void ExtractFilesFromZip(string zipFilename, string fileToAdd)
         {
-            string packagePath = @"c:\myfile.zip";
+            string packagePath = zipFilename;
             string extractDirectory = @"c:\unzipped";
             using (Package package = Package.Open(packagePath, FileMode.Open, FileAccess.Read))
             {
@@ -69,7 +69,7 @@ namespace FamilyBudget
                     }
                     using (Stream partStream = part.GetStream(FileMode.Open, FileAccess.Read))
                     {
-                        FileStream outputStream = File.OpenWrite(path);
+                        FileStream outputStream = File.Create(path);
                         CopyFrom(partStream, outputStream);
                         outputStream.Close();
                     }
