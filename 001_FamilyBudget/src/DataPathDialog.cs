@@ -177,7 +177,7 @@ namespace FamilyBudget {
 			var ids = (from row in this.dataManagerDataSet.DataPath.AsEnumerable() select row.Id).Distinct().ToList();
 			// Rows without an id yet (below 1) get numbers above the current maximum. For example,
 			// ids 1, 2, 0, 0 become 1, 2, 3, 4.
-			int nextId = ids.Max() + 1;
+			int nextId = ids.DefaultIfEmpty(0).Max() + 1;
 			foreach (DataManagerDataSet.DataPathRow row in this.dataManagerDataSet.DataPath.Rows)
 			{
 				if (row.Id < 1)

@@ -202,6 +202,25 @@ namespace FamilyBudget.Tests
         }
 
         [Fact]
+        public void DataPathListEmptiedFallsBackToTheLocalFolder()
+        {
+            using (DataPathDialog dlg = new DataPathDialog())
+                dlg.Show();
+            DataManager.CurrentDataPath = null;
+            using (DataPathDialog dlg = new DataPathDialog())
+            {
+                dlg.Show();
+                ((BindingSource)Field(dlg, "dataPathBindingSource").GetValue(dlg)).RemoveCurrent();
+                Call(dlg, "AcceptChanges");
+            }
+
+            Assert.Equal(dir, DataManager.CurrentDataPath);
+            DataManagerDataSet paths = new DataManagerDataSet();
+            paths.ReadXml(Path.Combine(dir, "DataPath.xml"));
+            Assert.Empty(paths.DataPath);
+        }
+
+        [Fact]
         public void BackupsListedForRestoreOnePerRun()
         {
             string backup = Directory.CreateDirectory(Path.Combine(dir, "backup")).FullName;
