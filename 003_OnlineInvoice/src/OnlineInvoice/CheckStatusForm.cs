@@ -705,6 +705,8 @@ namespace OnlineInvoice
             checkTaxnumberDataSet.CheckTaxnumber.Clear();
             waitBox.Line = "Adószám ellenéőrzés";
             waitBox.Start("Adószám ellenéőrzés", true);
+            try
+            {
             // The bulk check queries every partner between the two name prefixes, one call at a
             // time in this loop, so a wide range means as many service calls while the wait box is
             // shown.
@@ -787,7 +789,13 @@ namespace OnlineInvoice
                     }
                     break;
             }
-            // Any exception inside the loop skips this Stop, so the wait box stays open.
+            }
+            catch (Exception ex)
+            {
+                waitBox.Stop();
+                CMessageBox.Warning(this, ex.Message);
+                return;
+            }
             waitBox.Stop();
         }
 
