@@ -115,7 +115,11 @@ namespace OnlineInvoice{
                 mainManager.SendOnlineInvoice(pSzamlaId,productId,pOperationType);
             }
             catch(Exception e){
+                if(transaction.Connection!=null) transaction.Rollback();
                 throw e;
+            }
+            finally{
+                transaction.Dispose();
             }
         }
      
