@@ -68,7 +68,7 @@ namespace OnlineInvoice
             {
                 // Both branches take the same values. The check only tells apart errors that carry
                 // technical validation messages from those that do not.
-                if (tokenexchangerequest.GeneralError.technicalValidationMessages != null)
+                if (tokenexchangerequest.GeneralError != null && tokenexchangerequest.GeneralError.technicalValidationMessages != null)
                 {
                     errormessage = tokenexchangerequest.errorresponse;
                     elenvalto = tokenexchangerequest.GeneralError.ToString();
@@ -76,7 +76,7 @@ namespace OnlineInvoice
                 else
                 {
                     errormessage = tokenexchangerequest.errorresponse;
-                    elenvalto = tokenexchangerequest.GeneralError.ToString();
+                    elenvalto = Convert.ToString(tokenexchangerequest.GeneralError);
                 }
                 return errormessage;
             }
@@ -154,7 +154,7 @@ namespace OnlineInvoice
                         olirow.ManageInvoiceResponseXml = manageInvoiceresponceXML;
                         olirow.NavStatus = (Int32)OnlineSzamlaStatusa.SendingError;
 
-                        if (manageinvoicerequest.GeneralError.technicalValidationMessages != null)
+                        if (manageinvoicerequest.GeneralError != null && manageinvoicerequest.GeneralError.technicalValidationMessages != null)
                         {
                             olirow.ResponseLog = GetErrorResponse(manageinvoicerequest.errorresponse, manageinvoicerequest.GeneralError, manageinvoicerequest.GeneralError.technicalValidationMessages);
                         }
@@ -472,8 +472,8 @@ namespace OnlineInvoice
             string xml = querytrans.GenXML();
             querytrans.Send(xml);
             errormessage = querytrans.errorresponse;
-            // GeneralError is checked for null here but dereferenced unconditionally in the
-            // failure branch below.
+            // GeneralError may be null, so it is checked here and again in the failure branch
+            // below.
             if (querytrans.GeneralError != null)
                 generror = querytrans.GeneralError.ToString();
 
@@ -486,7 +486,7 @@ namespace OnlineInvoice
             }
             else
             {
-                if (querytrans.GeneralError.technicalValidationMessages != null)
+                if (querytrans.GeneralError != null && querytrans.GeneralError.technicalValidationMessages != null)
                 {
                     errormessage = querytrans.errorresponse;
                     elenvalto = querytrans.GeneralError.ToString();
@@ -494,7 +494,7 @@ namespace OnlineInvoice
                 else
                 {
                     errormessage = querytrans.errorresponse;
-                    elenvalto = querytrans.GeneralError.ToString();
+                    elenvalto = generror;
                 }
                 return errormessage;
             }
