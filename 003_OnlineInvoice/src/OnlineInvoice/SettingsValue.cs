@@ -81,10 +81,8 @@ namespace OnlineInvoice
         /// </summary>
         public DateTime MonitoringStartDate
         {
-            // Unlike the other properties this does no null check on the column, so a loaded row
-            // whose start date is null reaches the typed row accessor directly; only a missing row
-            // yields the default date.
-            get { if (srow == null) return Convert.ToDateTime("2018.07.01"); return srow.MonitoringStartDate; }
+            // Like the other properties, a missing row or a null start date yields the default date.
+            get { if (srow == null || srow.IsMonitoringStartDateNull()) return Convert.ToDateTime("2018.07.01"); return srow.MonitoringStartDate; }
         }
         /// <summary>
         /// Adószám
@@ -164,8 +162,8 @@ namespace OnlineInvoice
                         catch { }
                         if (settingParamDataSet.SettingTable.Rows.Count == 0)
                         {
-                            // This default row sets no start date, so MonitoringStartDate would
-                            // reach a null column on this path.
+                            // This default row sets no start date, so MonitoringStartDate returns
+                            // its default on this path.
                             srow = settingParamDataSet.SettingTable.NewSettingTableRow();
                             srow.TimerInterval = 15;
                             srow.VatValueLimit = 100;
