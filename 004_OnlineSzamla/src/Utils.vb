@@ -399,7 +399,7 @@ Public Class Utils
                      })
         Else
             err.Add(New ErrorMessages With _
-                {.funcCode = r.GeneralError.result.funcCode, _
+                {.funcCode = OnlineSzamla.FunctionCodeType.ERROR, _
                  .errorCode = "", _
                  .message = "Hiba" _
                  })
