@@ -51,8 +51,8 @@ namespace FamilyBudget
 
       // The date pickers are set from startDate and endDate, which the filter below also uses, so
       // the shown range and the listed bookings always agree.
-      fromDateEdit.Value = (object)startDate;
-      toDateEdit.Value = (object)endDate;
+      fromDateEdit.Value = startDate;
+      toDateEdit.Value = endDate;
 
       try
       {
@@ -170,9 +170,9 @@ namespace FamilyBudget
 
         // Each grid is sorted by category name, and the header glyph is set to match, since a
         // programmatic Sort does not always show the arrow.
-        this.extractInBrowser.Sort((DataGridViewColumn)this.columnTypeInColumn, ListSortDirection.Ascending);
+        this.extractInBrowser.Sort(this.columnTypeInColumn, ListSortDirection.Ascending);
         this.columnTypeInColumn.HeaderCell.SortGlyphDirection = SortOrder.Ascending;
-        this.extractOutBrowser.Sort((DataGridViewColumn)this.columnTypeOutColumn, ListSortDirection.Ascending);
+        this.extractOutBrowser.Sort(this.columnTypeOutColumn, ListSortDirection.Ascending);
         this.columnTypeOutColumn.HeaderCell.SortGlyphDirection = SortOrder.Ascending;
 
         sumIn = sumIncome;
@@ -231,7 +231,7 @@ namespace FamilyBudget
       }
       catch (Exception exc)
       {
-        CMessageBox.Warning((IWin32Window)this, "Hiba a könyvelt adatok betöltésében", exc.Message);
+        CMessageBox.Warning(this, "Hiba a könyvelt adatok betöltésében", exc.Message);
       }
     }
 
