@@ -415,9 +415,9 @@ namespace FamilyBudget
                         // stays until the next tick.
                         try
                         {
-                            using (Image barcodimage = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row - 1][photosPathDataSet.PhotoPath.PathColumn].ToString()))
+                            using (Image photo = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row - 1][photosPathDataSet.PhotoPath.PathColumn].ToString()))
                             {
-                                img = new Bitmap(barcodimage, size);
+                                img = new Bitmap(photo, size);
                             }
                             photoPanel.BackgroundImage.Dispose();
                             photoPanel.BackgroundImage = img;

@@ -96,10 +96,10 @@ namespace OnlineInvoice
             string funkCode = string.Empty;
             string requestId = string.Empty;
             string timestemp = string.Empty;
-            string abc = string.Empty;
+            string invStat = string.Empty;
             string message = string.Empty;
             string errorCode = string.Empty;
-            string tokenresponcexml = string.Empty;
+            string manageInvoiceRequestXml = string.Empty;
             string manageInvoiceresponceXML = string.Empty;
             string queryStatusResponseXml = string.Empty;
 
@@ -112,9 +112,8 @@ namespace OnlineInvoice
             manageinvoicerequest.exchangeToken = tokenexchange;
             string xml = manageinvoicerequest.GenXML();
             // The request is re-serialised indented so that it can be stored readably.
-            // tokenresponcexml therefore holds the generated request, not a token response.
             XDocument doc = XDocument.Parse(xml);
-            tokenresponcexml = doc.ToString();
+            manageInvoiceRequestXml = doc.ToString();
             manageinvoicerequest.Send(xml);
             XDocument docresponse = null;
             // An empty response marks a failed send. The row is then stamped ERROR / SendingError
@@ -144,12 +143,12 @@ namespace OnlineInvoice
                         // is stored instead. The same negative-length rule guards every extraction
                         // below. A closing tag that appears before its opening tag also yields a
                         // length of zero or less.
-                        startpos = tokenresponcexml.IndexOf("<message>") + 9;
-                        length = tokenresponcexml.IndexOf("</message>") - startpos;
+                        startpos = manageInvoiceRequestXml.IndexOf("<message>") + 9;
+                        length = manageInvoiceRequestXml.IndexOf("</message>") - startpos;
                         if (length > 0)
-                            olirow.TokenPesponseXml = tokenresponcexml.Substring(startpos, length);
+                            olirow.TokenPesponseXml = manageInvoiceRequestXml.Substring(startpos, length);
                         else
-                            olirow.TokenPesponseXml = tokenresponcexml;
+                            olirow.TokenPesponseXml = manageInvoiceRequestXml;
                         olirow.SzamlaXml = pXML;
                         olirow.ManageInvoiceResponseXml = manageInvoiceresponceXML;
                         olirow.NavStatus = (Int32)OnlineSzamlaStatusa.SendingError;
@@ -228,9 +227,9 @@ namespace OnlineInvoice
                 startpos = responsexml.IndexOf("<invoiceStatus>") + 15;
                 length = responsexml.IndexOf("</invoiceStatus>") - startpos;
                 if (length > 0)
-                    abc = responsexml.Substring(startpos, length);
+                    invStat = responsexml.Substring(startpos, length);
                 else
-                    abc = "ERROR";
+                    invStat = "ERROR";
 
                 startpos = responsexml.IndexOf("<message>") + 9;
                 length = responsexml.IndexOf("</message>") - startpos;
@@ -259,13 +258,13 @@ namespace OnlineInvoice
                     {
                         olirow = (OnlineInvoiceDataSet.OnlineInvoiceRow)onlineInvoiceDataSet.OnlineInvoice.Rows[0];
                         olirow.TransactionId = ret;
-                        olirow.NavStatusText = abc;
-                        olirow.TokenPesponseXml = tokenresponcexml;
+                        olirow.NavStatusText = invStat;
+                        olirow.TokenPesponseXml = manageInvoiceRequestXml;
                         olirow.SzamlaXml = pXML;
                         olirow.ManageInvoiceResponseXml = manageInvoiceresponceXML;
                         // Any status outside these four leaves NavStatus at its stored value,
                         // while NavStatusText still takes the new text.
-                        switch (abc)
+                        switch (invStat)
                         {
                             case "RECEIVED":
                                 olirow.NavStatus = (int)OnlineSzamlaStatusa.SendedSuccessfully;
@@ -327,12 +326,12 @@ namespace OnlineInvoice
             string invStat = string.Empty;
             string message = string.Empty;
             string errorCode = string.Empty;
-            string tokenresponcexml = string.Empty;
+            string queryStatusResponseXml = string.Empty;
 
             string responsexml = QueryInvoiceStatus(pTranzakcioID);
-            tokenresponcexml = responsexml;
-            // The raw, indented response is kept in tokenresponcexml for the history item, and
-            // only the stripped copy is searched.
+            queryStatusResponseXml = responsexml;
+            // The raw, indented response is kept in queryStatusResponseXml for the history item,
+            // and only the stripped copy is searched.
             responsexml = Regex.Replace(responsexml, @"\t|\n|\r", "");
             startpos = responsexml.IndexOf("<transactionId>") + 15;
             length = responsexml.IndexOf("</transactionId>") - startpos;
@@ -434,7 +433,7 @@ namespace OnlineInvoice
                         olitrow.RequestId = requestId;
                         olitrow.StatusLog = message;
                         olitrow.ErrorCode = errorCode;
-                        olitrow.PesponseXml = tokenresponcexml;
+                        olitrow.PesponseXml = queryStatusResponseXml;
                         this.onlineInvoiceDataSet.OnlineInvoiceItem.AddOnlineInvoiceItemRow(olitrow);
                         onlineInvoiceItemTableAdapter.Update(this.onlineInvoiceDataSet.OnlineInvoiceItem);
                     }
@@ -507,7 +506,6 @@ namespace OnlineInvoice
         /// </summary>
         public int QueryTaxPayer(string pTaxNumber, out string pMessage, out string pXDocument, out string pResultMessage)
         {
-            string firstsixdigits = settingsValue.Jelszo;
             pMessage = pXDocument = pResultMessage = string.Empty;
             SzlaQueryTaxpayer querytaxpayer = new SzlaQueryTaxpayer();
             querytaxpayer.SetTaxNumber(pTaxNumber);
