@@ -23,13 +23,13 @@ namespace OnlineInvoice{
             string AppProductName=cAbout.Description;
             switch(AppProductName){
                 case "MP":
-                    return 1;
+                    return (int)ProductType.Medi;
                 case "SG":
-                return 0;
+                return (int)ProductType.Signalmik;
                 case "KH":
-                    return 2;
+                    return (int)ProductType.Khalas;
                 case "CX":
-                    return 3;
+                    return (int)ProductType.Drarovel;
                 default:
                     return -1;
             }
@@ -87,11 +87,11 @@ namespace OnlineInvoice{
                 // pInvoiceXmlType 3 sends a modification and 4 a cancellation; every other value
                 // is sent as a new invoice.
                 switch (pInvoiceXmlType){
-                case 3:
-                    pOperationType=OperationType.MODIFY;//3-MODIFY
+                case (int)NavInvoiceOperationType.MODIFY:
+                    pOperationType=OperationType.MODIFY;
                     break;
-                case 4:
-                    pOperationType = OperationType.STORNO;//4-STORNO
+                case (int)NavInvoiceOperationType.STORNO:
+                    pOperationType = OperationType.STORNO;
                     break;
                 default:
                     pOperationType = OperationType.CREATE;
@@ -234,7 +234,7 @@ namespace OnlineInvoice{
             Cobra.Util.AboutInfo cAbout=new Cobra.Util.AboutInfo();
 
             switch(GetProductId()){
-                case 1:
+                case (int)ProductType.Medi:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckMediInvoiceTableAdapter tableAdapterM=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckMediInvoiceTableAdapter();
                         tableAdapterM.Connection=pConnection;
                         tableAdapterM.Fill(ds.CheckMediInvoice,pSzamlaId);
@@ -248,7 +248,7 @@ namespace OnlineInvoice{
                         row.NavStatus=mediSzamla.NavStatus;
                         row.StornoDoneId=mediSzamla.StornoDoneId;
                     break;
-                case 0:
+                case (int)ProductType.Signalmik:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckSignalInvoiceTableAdapter tableAdapterS=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckSignalInvoiceTableAdapter();
                         tableAdapterS.Connection=pConnection;
                         tableAdapterS.Fill(ds.CheckSignalInvoice,pSzamlaId);
@@ -260,7 +260,7 @@ namespace OnlineInvoice{
                         row.NavStatus=signalSzamla.NavStatus;
                         row.StornoDoneId=signalSzamla.StornoDoneId;
                     break;
-                case 2:
+                case (int)ProductType.Khalas:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckKhalasInvoiceTableAdapter tableAdapterK=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckKhalasInvoiceTableAdapter();
                         tableAdapterK.Connection=pConnection;
                         tableAdapterK.Fill(ds.CheckKhalasInvoice,pSzamlaId);
@@ -272,7 +272,7 @@ namespace OnlineInvoice{
                         row.NavStatus=khalasSzamla.NavStatus;
                         row.StornoDoneId=khalasSzamla.StornoDoneId;
                     break;
-                case 3:
+                case (int)ProductType.Drarovel:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckLorlaliaInvoiceTableAdapter tableAdapterC=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckLorlaliaInvoiceTableAdapter();
                         tableAdapterC.Connection=pConnection;
                         tableAdapterC.Fill(ds.CheckLorlaliaInvoice,pSzamlaId);
@@ -349,7 +349,7 @@ namespace OnlineInvoice{
             // already carries it.
             pMessege="Hibás belső azonosító (SzamlaId)";
             switch(GetProductId()){
-                case 1:
+                case (int)ProductType.Medi:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckMediInvoiceTableAdapter tableAdapterM=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckMediInvoiceTableAdapter();
                         tableAdapterM.Connection=pConnection;
                         tableAdapterM.Fill(ds.CheckMediInvoice,pSzamlaId);
@@ -361,7 +361,7 @@ namespace OnlineInvoice{
                         row.NavStatus=mediSzamla.NavStatus;
                         row.StornoDoneId=mediSzamla.StornoDoneId;
                     break;
-                case 0:
+                case (int)ProductType.Signalmik:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckSignalInvoiceTableAdapter tableAdapterS=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckSignalInvoiceTableAdapter();
                         tableAdapterS.Connection=pConnection;
                         tableAdapterS.Fill(ds.CheckSignalInvoice,pSzamlaId);
@@ -373,7 +373,7 @@ namespace OnlineInvoice{
                         row.NavStatus=signalSzamla.NavStatus;
                         row.StornoDoneId=signalSzamla.StornoDoneId;
                     break;
-                case 2:
+                case (int)ProductType.Khalas:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckKhalasInvoiceTableAdapter tableAdapterK=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckKhalasInvoiceTableAdapter();
                         tableAdapterK.Connection=pConnection;
                         tableAdapterK.Fill(ds.CheckKhalasInvoice,pSzamlaId);
@@ -385,7 +385,7 @@ namespace OnlineInvoice{
                         row.NavStatus=khalasSzamla.NavStatus;
                         row.StornoDoneId=khalasSzamla.StornoDoneId;
                     break;
-                case 3:
+                case (int)ProductType.Drarovel:
                         OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckLorlaliaInvoiceTableAdapter tableAdapterC=new OnlineInvoice.OnlineInvoiceDataSetTableAdapters.CheckLorlaliaInvoiceTableAdapter();
                         tableAdapterC.Connection=pConnection;
                         tableAdapterC.Fill(ds.CheckLorlaliaInvoice,pSzamlaId);

@@ -729,16 +729,16 @@ namespace OnlineInvoice
             string result = string.Empty;
             switch (pTermek)
             {
-                case 0:
+                case (int)ProductType.Signalmik:
                     LoadLorsavikSzamla(pSzamlaId);
                     break;
-                case 1:
+                case (int)ProductType.Medi:
                     LoadMediSzamla(pSzamlaId);
                     break;
-                case 2:
+                case (int)ProductType.Khalas:
                     LoadDraderelSzamla(pSzamlaId);
                     break;
-                case 3:
+                case (int)ProductType.Drarovel:
                     LoadLorlaliaSzamla(pSzamlaId);
                     break;
             }
@@ -1367,16 +1367,16 @@ namespace OnlineInvoice
             // srow and vrow. Everything below reads only those fields.
             switch (pTermek)
             {
-                case 0:
+                case (int)ProductType.Signalmik:
                     LoadLorsavikSzamla(pSzamlaId);
                     break;
-                case 1:
+                case (int)ProductType.Medi:
                     LoadMediSzamla(pSzamlaId);
                     break;
-                case 2:
+                case (int)ProductType.Khalas:
                     LoadDraderelSzamla(pSzamlaId);
                     break;
-                case 3:
+                case (int)ProductType.Drarovel:
                     LoadLorlaliaSzamla(pSzamlaId);
                     break;
             }
