@@ -387,23 +387,11 @@ namespace FamilyBudget
                     // or less throws and is caught by the outer catch.
                     imageTimer.Interval = settingRow.TimerLoop * 1000;
 
-                    Image file = Image.FromFile(photosPathDataSet.PhotoPath.Rows[0][photosPathDataSet.PhotoPath.PathColumn].ToString());
-
-                    int width = file.Size.Width;
-                    int height = file.Size.Height;
-
                     // Images are stretched to the panel size taken at this moment, so a later
                     // resize of the panel is not reflected in the slides.
                     Size size = new Size(photoPanel.Width, photoPanel.Height);
 
-                    Image img = new Bitmap(file, size);
-                    file.Dispose();
-                    Image previous = photoPanel.BackgroundImage;
-                    photoPanel.BackgroundImage = img;
-                    if (previous != null)
-                    {
-                        previous.Dispose();
-                    }
+                    ShowSlide(photosPathDataSet.PhotoPath.Rows[0][photosPathDataSet.PhotoPath.PathColumn].ToString(), size);
                     photoPanel.BackgroundImageLayout = ImageLayout.Center;
                     imageTimer.Tick += delegate(object sender, EventArgs ex)
                     {
@@ -415,15 +403,7 @@ namespace FamilyBudget
                         // stays until the next tick.
                         try
                         {
-                            using (Image photo = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row - 1][photosPathDataSet.PhotoPath.PathColumn].ToString()))
-                            {
-                                img = new Bitmap(photo, size);
-                            }
-                            photoPanel.BackgroundImage.Dispose();
-                            photoPanel.BackgroundImage = img;
-
-                            width = img.Size.Width;
-                            height = img.Size.Height;
+                            ShowSlide(photosPathDataSet.PhotoPath.Rows[row - 1][photosPathDataSet.PhotoPath.PathColumn].ToString(), size);
                         }
                         catch { }
                     };

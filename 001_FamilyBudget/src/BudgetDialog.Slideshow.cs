@@ -42,23 +42,28 @@ namespace FamilyBudget
                 {
                     row = 0;
                 }
-                Image img;
-                using (Image original = Image.FromFile(photosPathDataSet.PhotoPath.Rows[row][photosPathDataSet.PhotoPath.PathColumn].ToString()))
-                {
-                    Size size = new Size(photoPanel.Width, photoPanel.Height);
-                    // Stretches to the panel's exact size without keeping the aspect ratio, so an
-                    // 800x600 photo in a 400x400 panel becomes 400x400.
-                    img = new Bitmap(original, size);
-                }
-                Image previous = photoPanel.BackgroundImage;
-                photoPanel.BackgroundImage = img;
-                if (previous != null)
-                {
-                    previous.Dispose();
-                }
+                ShowSlide(photosPathDataSet.PhotoPath.Rows[row][photosPathDataSet.PhotoPath.PathColumn].ToString(), new Size(photoPanel.Width, photoPanel.Height));
                 photoPanel.BackgroundImageLayout = ImageLayout.Center;
                 // Advances after showing, so the next tick shows the following photo.
                 row++;
+            }
+        }
+
+        /// <summary>
+        /// Shows the photo file as the panel's background, stretched to pSize without keeping the
+        /// aspect ratio (an 800x600 photo in a 400x400 panel becomes 400x400). The file is closed
+        /// and the previous background released.
+        /// </summary>
+        private void ShowSlide(string pPath, Size pSize)
+        {
+            Image previous = photoPanel.BackgroundImage;
+            using (Image photo = Image.FromFile(pPath))
+            {
+                photoPanel.BackgroundImage = new Bitmap(photo, pSize);
+            }
+            if (previous != null)
+            {
+                previous.Dispose();
             }
         }
     }
