@@ -35,7 +35,7 @@ Public Class CalendarCell
         Dim ctl As CalendarEditingControl = DirectCast(DataGridView.EditingControl, CalendarEditingControl)
         ' A DateTimePicker cannot hold Nothing. An empty cell is shown with a blank custom format,
         ' while the picker keeps whatever date it had.
-        If Me.Value Is Nothing Then
+        If Me.Value Is Nothing OrElse IsDBNull(Me.Value) Then
             ctl.Format = DateTimePickerFormat.Custom
             ctl.CustomFormat = " "
         Else
@@ -70,7 +70,10 @@ Class CalendarEditingControl
     Private valueIsChanged As Boolean = False
     Private rowIndexNum As Integer
     Function GetEditingControlFormattedValue(ByVal context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
-        ' This always gives a short date string, even while the picker is blanked.
+        ' A blanked picker gives an empty string; otherwise this gives a short date string.
+        If Me.Format = DateTimePickerFormat.Custom AndAlso Me.CustomFormat = " " Then
+            Return String.Empty
+        End If
         Return Me.Value.ToShortDateString()
     End Function
     Public Property EditingControlFormattedValue() As Object Implements System.Windows.Forms.IDataGridViewEditingControl.EditingControlFormattedValue
