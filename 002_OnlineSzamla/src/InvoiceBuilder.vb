@@ -158,8 +158,8 @@ Public Class Invoice
             Dim Li As LineType = New LineType()
             Dim Line As LineAmountsNormalType = New LineAmountsNormalType()
             Li.Item = Line
-            ' Each line starts with a 0.27 vatPercentage. Mapped vatPercentage paths are skipped
-            ' below, so this default always stays.
+            ' Each line starts with a 0.27 vatPercentage. A mapped, non-null vatPercentage value
+            ' replaces this default below.
             Dim vatRate As New VatRateType
             vatRate.ItemElementName = ItemChoiceType1.vatPercentage
             vatRate.Item = 0.27D
@@ -170,7 +170,10 @@ Public Class Invoice
                 If ISzotar.ContainsKey(name) AndAlso ISzotar(name).Contains(".line") Then
                     Dim Szam As String = ISzotar(name).Substring(ISzotar(name).IndexOf(".line") + 1)
                     Szam = Szam.Substring(Szam.IndexOf(".") + 1)
-                    If Szam.Contains(".vatPercentage") Then Continue For
+                    If Szam.Contains(".vatPercentage") Then
+                        If RowLINE(name) IsNot DBNull.Value Then vatRate.Item = Convert.ToDecimal(RowLINE(name), System.Globalization.CultureInfo.InvariantCulture)
+                        Continue For
+                    End If
                     SetObjProperty(Li, Szam.Replace(".vatPercentage", ".ItemElementName"), RowLINE(name))
                 End If
             Next
