@@ -106,17 +106,19 @@ Public Class SzlaManageInvoiceRequest
 
     Public Sub AddSzamlaXmlfromDirectory(ByVal xmldir As String, Optional ByVal operation As Integer = OperationType.CREATE)
         Dim op As Integer
+        Dim anyAnnul As Boolean = False
         For Each xmlFile As String In Directory.GetFiles(xmldir, "*.xml")
             op = operation
             ' The match is case-insensitive and tests the full path, so a directory name
-            ' containing "_MODIFY" also counts. The batch flag below still uses the operation
-            ' parameter, not these per-file values.
+            ' containing "_MODIFY" also counts. The batch flag below is set when the operation
+            ' parameter or any file marks annulment.
             If xmlFile.ToUpper().Contains("_MODIFY") Then
                 op = OperationType.MODIFY
             ElseIf xmlFile.ToUpper().Contains("_STORNO") Then
                 op = OperationType.STORNO
             ElseIf xmlFile.ToUpper().Contains("_ANNUL") Then
                 op = OperationType.ANNUL
+                anyAnnul = True
             Else
                 op = operation
             End If
@@ -124,7 +126,7 @@ Public Class SzlaManageInvoiceRequest
             InsertSzamlaXml(ReadSzamlaXML(xmlFile), op)
         Next
 
-        If operation = OperationType.ANNUL Then
+        If operation = OperationType.ANNUL OrElse anyAnnul Then
             ivoplist.technicalAnnulment = True
         Else
             ivoplist.technicalAnnulment = False
@@ -147,9 +149,10 @@ Public Class SzlaManageInvoiceRequest
     End Sub
 
     Private Function ReadSzamlaXML(ByVal xmlFile As String) As String
-        Dim sr As New StreamReader(xmlFile)
-        Dim xml = sr.ReadToEnd
-        Return xml
+        Using sr As New StreamReader(xmlFile)
+            Dim xml = sr.ReadToEnd
+            Return xml
+        End Using
 
     End Function
 
