@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.IO.Compression
 Imports System.Text
 Imports System.Xml
 Imports System.Xml.Serialization
@@ -85,12 +86,25 @@ Public Class SzlaQueryInvoiceDataRequest
     Public ReadOnly Property invoiceXML() As String
         Get
             If Not invoiceResult Is Nothing Then
-                Dim xmlS As String = Utils.PrettyXML(System.Text.Encoding.UTF8.GetString(invoiceResult.invoice))
+                Dim invoiceBytes As Byte() = invoiceResult.invoice
+                If invoiceResult.compressedContentIndicator Then invoiceBytes = DecompressInvoice(invoiceBytes)
+                Dim xmlS As String = Utils.PrettyXML(System.Text.Encoding.UTF8.GetString(invoiceBytes))
                 Return xmlS
             End If
             Return String.Empty
         End Get
     End Property
+
+    Private Shared Function DecompressInvoice(ByVal data As Byte()) As Byte()
+        Using input As New MemoryStream(data)
+            Using gz As New GZipStream(input, CompressionMode.Decompress)
+                Using output As New MemoryStream()
+                    gz.CopyTo(output)
+                    Return output.ToArray()
+                End Using
+            End Using
+        End Using
+    End Function
 
 
     ''' <summary>
