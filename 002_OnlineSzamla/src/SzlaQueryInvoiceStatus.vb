@@ -291,9 +291,9 @@ Public Class SzlaQueryInvoiceStatus : Inherits QueryInvoiceStatusRequest
                     status.index = proc.index
                     status.invoiceStatus = proc.invoiceStatus
                     ' Ordinal shift: technical ERROR (1) becomes business ERROR (0).
-                    status.validationResultCode = CType(CInt(tech.validationResultCode) - 1, BusinessResultCodeType)
+                    status.validationResultCode = CType(Math.Max(CInt(tech.validationResultCode) - 1, CInt(BusinessResultCodeType.ERROR)), BusinessResultCodeType)
 
-                    status.validationResult = [Enum].GetName(GetType(BusinessResultCodeType), CInt(tech.validationResultCode) - 1)
+                    status.validationResult = [Enum].GetName(GetType(BusinessResultCodeType), status.validationResultCode)
                     status.validationErrorCode = tech.validationErrorCode
                     status.message = tech.message
                     status.invoiceNumber = invoiceNumber
@@ -319,7 +319,11 @@ Public Class SzlaQueryInvoiceStatus : Inherits QueryInvoiceStatusRequest
     End Function
 
     Public Function getProcessingResultArray() As StatusResultType()
-        Return getProcessingResult().ToArray
+        Dim results As List(Of StatusResultType) = getProcessingResult()
+        If results Is Nothing Then
+            Return Nothing
+        End If
+        Return results.ToArray
     End Function
 #End Region
 
