@@ -208,33 +208,35 @@ Public Class SzlaQueryTaxpayer : Inherits QueryTaxpayerRequest
         Dim data As New taxPayerDatas
         data = getTaxPayerDatas()
         Try
-            result.AppendLine("taxpayerValidity" + ";" +
-                              "taxNumber" + ";" +
-                              "taxpayerName" + ";" +
-                              "countryCode" + ";" +
-                              "postalCode" + ";" +
-                              "city" + ";" +
-                              "streetName" + ";" +
-                              "publicPlaceCategory" + ";" +
-                              "number" + ";" +
-                              "building" + ";" +
-                              "staircase" + ";" +
-                              "floor" + ";" +
+            If header Then
+            result.AppendLine("taxpayerValidity" + delimiter +
+                              "taxNumber" + delimiter +
+                              "taxpayerName" + delimiter +
+                              "countryCode" + delimiter +
+                              "postalCode" + delimiter +
+                              "city" + delimiter +
+                              "streetName" + delimiter +
+                              "publicPlaceCategory" + delimiter +
+                              "number" + delimiter +
+                              "building" + delimiter +
+                              "staircase" + delimiter +
+                              "floor" + delimiter +
                               "door" + "")
+            End If
             With data
-                result.Append(IIf(.taxPayerValidity, "Valid", "Invalid") + ";")
-                result.Append(If(taxNumber, String.Empty) + ";")
-                result.Append(If(.taxpayerName, String.Empty) + ";")
-                result.Append(If(.countryCode, String.Empty) + ";")
-                result.Append(If(.postalCode, String.Empty) + ";")
-                result.Append(If(.city, String.Empty) + ";")
-                result.Append(If(.streetName, String.Empty) + ";")
-                result.Append(If(.publicPlaceCategory, String.Empty) + ";")
-                result.Append(If(.number, String.Empty) + ";")
-                result.Append(If(.building, String.Empty) + ";")
-                result.Append(If(.staircase, String.Empty) + ";")
-                result.Append(If(.floor, String.Empty) + ";")
-                result.Append(If(.door, String.Empty) + ";")
+                result.Append(IIf(.taxPayerValidity, "Valid", "Invalid") + delimiter)
+                result.Append(If(taxNumber, String.Empty) + delimiter)
+                result.Append(If(.taxpayerName, String.Empty) + delimiter)
+                result.Append(If(.countryCode, String.Empty) + delimiter)
+                result.Append(If(.postalCode, String.Empty) + delimiter)
+                result.Append(If(.city, String.Empty) + delimiter)
+                result.Append(If(.streetName, String.Empty) + delimiter)
+                result.Append(If(.publicPlaceCategory, String.Empty) + delimiter)
+                result.Append(If(.number, String.Empty) + delimiter)
+                result.Append(If(.building, String.Empty) + delimiter)
+                result.Append(If(.staircase, String.Empty) + delimiter)
+                result.Append(If(.floor, String.Empty) + delimiter)
+                result.Append(If(.door, String.Empty))
             End With
 
             Return result.ToString
