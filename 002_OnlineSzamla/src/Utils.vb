@@ -166,6 +166,7 @@ Public Class Utils
                         Case Else
                             e.errorresponse = GenerateGeneralErrorXML(CInt(CType(ex.Response, HttpWebResponse).StatusCode), ex.Message)
                     End Select
+                    ex.Response.Close()
                 Case Else
                     ' No HTTP response exists here, such as for DNS, connection or timeout
                     ' failures, so the WebExceptionStatus value serves as the code.
@@ -322,8 +323,8 @@ Public Class Utils
         sb.AppendLine("<GeneralErrorResponse xmlns=""http://schemas.nav.gov.hu/OSA/1.0/api"" xmlns:ns2=""http://schemas.nav.gov.hu/OSA/1.0/data"">")
         sb.AppendLine("<result>")
         sb.AppendLine("<funcCode>ERROR</funcCode>")
-        sb.AppendLine("<errorCode>" + code + "</errorCode>")
-        sb.AppendLine("<message>" + message + "</message>")
+        sb.AppendLine("<errorCode>" + SecurityElement.Escape(code) + "</errorCode>")
+        sb.AppendLine("<message>" + SecurityElement.Escape(message) + "</message>")
         sb.AppendLine("</result>")
         sb.AppendLine("</GeneralErrorResponse>")
 
@@ -374,7 +375,7 @@ Public Class Utils
 
         Else
             resultList.Add(New ErrorMessages() With { _
-             .funcCode = CInt(response.GeneralError.result.funcCode), _
+             .funcCode = CInt(FunctionCodeType.[ERROR]), _
              .errorCode = "", _
              .message = "Hiba" _
          })
@@ -394,7 +395,7 @@ Public Class Utils
             errors = writeErrorMessages(unirequest)
             Dim result As New StringBuilder()
             If header Then
-                result.AppendLine("funcCode;errorCode;message;validationResultCode;technicalMessage")
+                result.AppendLine("funcCode;errorCode;message;validationResultCode;technicalMessage".Replace(";", delimiter))
             End If
             For Each item As ErrorMessages In errors
                 result.Append([Enum].GetName(GetType(FunctionCodeType), item.funcCode) + delimiter)
@@ -516,7 +517,7 @@ Public Class Utils
         End If
 
         If HasIndexes Then
-            Indexes = Indexes.Replace("[", "").Replace("]", "")
+            Indexes = Indexes.Replace("[", "").Replace("]", "").Replace("(", "").Replace(")", "")
             If TypeOf Result Is Array Then
                 Dim index As Integer = -1
                 Integer.TryParse(Indexes, index)
@@ -630,7 +631,7 @@ Public Class Utils
         End If
 
         If isIndexed Then
-            Indexes = Indexes.Replace("[", "(").Replace("]", ")")
+            Indexes = Indexes.Replace("[", "").Replace("]", "").Replace("(", "").Replace(")", "")
 
             If TypeOf result Is Array Then
                 Dim index As Integer = -1
@@ -752,7 +753,7 @@ Public Class Utils
     End Function
     Public Shared Sub Settings(settings As AppSettings)
         If settings Is Nothing Then
-            My.Settings.OnlineSzamlaSettings.Load()
+            My.Settings.OnlineSzamlaSettings = My.Settings.OnlineSzamlaSettings.Load()
             settings = My.Settings.OnlineSzamlaSettings
         End If
 
