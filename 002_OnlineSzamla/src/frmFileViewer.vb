@@ -54,8 +54,8 @@ Public Class frmFileViewer
     End Sub
 
     Private Sub ShowXML(ByVal myString As String)
-        Dim ascii As New System.Text.ASCIIEncoding()
-        Dim byteSourceText As [Byte]() = ascii.GetBytes(myString)
+        Dim utf8 As New System.Text.UTF8Encoding()
+        Dim byteSourceText As [Byte]() = utf8.GetBytes(myString)
 
         Dim ms As New MemoryStream(byteSourceText)
 
@@ -72,9 +72,10 @@ Public Class frmFileViewer
 #Region " XML equipments "
 
     Private Sub XML2Rtb(ByVal filename As String, ByVal rtb As RichTextBox)
-        Dim fin As BinaryReader = New BinaryReader(File.OpenRead(filename))
-
-        Dim buff As [Byte]() = fin.ReadBytes(CInt(fin.BaseStream.Length))
+        Dim buff As [Byte]()
+        Using fin As BinaryReader = New BinaryReader(File.OpenRead(filename))
+            buff = fin.ReadBytes(CInt(fin.BaseStream.Length))
+        End Using
         Dim ms As New MemoryStream(buff, 0, buff.Length)
 
         ms.Write(buff, 0, buff.Length)
@@ -108,9 +109,9 @@ Public Class frmFileViewer
             Select Case xr.NodeType
 
                 Case Xml.XmlNodeType.XmlDeclaration
-                    sb.Append("\cf2<")
-                    sb.Append(xr.Value)
-                    sb.AppendLine(">\par")
+                    sb.Append("\cf2<?xml ")
+                    sb.Append(RtfEscape(xr.Value))
+                    sb.AppendLine("?>\par")
                 Case Xml.XmlNodeType.Element
 
                     ' A previous element is still open with no text yet, so this child starts on a
@@ -129,22 +130,29 @@ Public Class frmFileViewer
 
                     sb.Append("\cf2<")
                     sb.Append("\cf3")
-                    sb.Append(xr.Name)
+                    sb.Append(RtfEscape(xr.Name))
                     If xr.AttributeCount > 0 Then
                         For i As Integer = 0 To xr.AttributeCount - 1
                             ' Moving onto an attribute changes Name and Value to the attribute's
                             ' own.
                             xr.MoveToAttribute(i)
                             sb.Append(" \cf2")
-                            sb.Append(" " & xr.Name)
+                            sb.Append(" " & RtfEscape(xr.Name))
                             sb.Append("=\b")
-                            sb.Append(" """ & xr.Value & """\b0 ")
+                            sb.Append(" """ & RtfEscape(xr.Value) & """\b0 ")
                         Next [i]
                     End If
-                    sb.Append("\cf2>")
+                    xr.MoveToElement()
+                    If xr.IsEmptyElement Then
+                        indentCount -= 1
+                        closeOpenNode = False
+                        sb.AppendLine("\cf2/>\par")
+                    Else
+                        sb.Append("\cf2>")
+                    End If
                 Case Xml.XmlNodeType.Text
                     sb.Append("\cf1\b ")
-                    sb.Append(xr.Value)
+                    sb.Append(RtfEscape(xr.Value))
                     sb.Append("\b0 ")
                     textNode = True
                 Case Xml.XmlNodeType.EndElement
@@ -160,7 +168,7 @@ Public Class frmFileViewer
                     closeOpenNode = False
                     textNode = False
                     sb.Append("\cf2</\cf3")
-                    sb.Append(xr.Name)
+                    sb.Append(RtfEscape(xr.Name))
                     sb.AppendLine("\cf2>\par")
             End Select
         End While
@@ -170,6 +178,25 @@ Public Class frmFileViewer
 
         rtb.Rtf = sb.ToString
     End Sub
+
+    Private Function RtfEscape(ByVal s As String) As String
+        Dim esc As New Text.StringBuilder()
+        For Each c As Char In s
+            Select Case c
+                Case "\"c, "{"c, "}"c
+                    esc.Append("\"c).Append(c)
+                Case Else
+                    Dim code As Integer = AscW(c)
+                    If code > 127 Then
+                        If code > 32767 Then code -= 65536
+                        esc.Append("\u").Append(code).Append("?"c)
+                    Else
+                        esc.Append(c)
+                    End If
+            End Select
+        Next
+        Return esc.ToString()
+    End Function
 
     Private Function PrettyXML(ByVal XMLString As String) As String
         ' Load the XmlDocument with the XML.
