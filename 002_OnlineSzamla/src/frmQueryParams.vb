@@ -169,7 +169,7 @@ Public Class frmQueryParams
         Dim act As Param = params.Find(Function(p As Param) p.Name = DataGridView1.SelectedRows.Item(0).Cells("feltetel").Value.ToString())
         ' Default parameters are mandatory rows and stay in the grid.
         If act.Default Then Exit Sub
-        DataGridView1.Rows.RemoveAt(DataGridView1.CurrentRow.Index)
+        DataGridView1.Rows.Remove(DataGridView1.SelectedRows.Item(0))
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
