@@ -7,6 +7,7 @@ Public Class frmViewer
     Dim dt As New DataTable
     Dim sb As New System.Text.StringBuilder
     Dim dictnamefield As String = String.Empty
+    Dim optionalFont As Font
     ''' <summary>
     ''' Setting the name loads that dictionary file at once, so it must be set after construction,
     ''' when the columns exist.
@@ -112,9 +113,9 @@ Public Class frmViewer
         dlg.FileName = Application.StartupPath + "\\..\\..\\example.xml"
 
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' EndsWith is case sensitive, so any name not ending in lowercase "xml" is opened as a
+            ' EndsWith ignores case here, so any name not ending in "xml" is opened as a
             ' schema.
-            If dlg.FileName.EndsWith("xml") Then
+            If dlg.FileName.EndsWith("xml", StringComparison.OrdinalIgnoreCase) Then
                 XMLTreeDisplay(dlg.FileName)
             Else
 
@@ -171,8 +172,14 @@ Public Class frmViewer
         Dim sc As New XmlSchemaSet
         AddHandler sc.ValidationEventHandler, AddressOf ValidationCallback
         ' Schema warnings and errors are reported through ValidationCallback as message boxes.
-        sc.Add(Nothing, XSDFilename)
-        sc.Compile()
+        Try
+            sc.Add(Nothing, XSDFilename)
+            sc.Compile()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Return
+        End Try
+        If Not sc.IsCompiled Then Return
 
         TreeView1.Nodes.Clear()
         ' For each schema, add a new root node.
@@ -195,6 +202,11 @@ Public Class frmViewer
             End If
         End If
     End Sub
+
+    Private Function getOptionalFont() As Font
+        If optionalFont Is Nothing Then optionalFont = New Font(TreeView1.Font, FontStyle.Regular)
+        Return optionalFont
+    End Function
 
     Private Sub TraverseSOM(ByVal Schema As XmlSchema, ByVal tnode As TreeNode)
 
@@ -221,7 +233,7 @@ Public Class frmViewer
 
             ' Optional elements are shown with a regular font
             If elem.MinOccurs = 0 Then
-                treeelem.NodeFont = New Font(TreeView1.Font, FontStyle.Regular)
+                treeelem.NodeFont = getOptionalFont()
             End If
 
             ' Color parameters default to Color.Empty; only choice items get a colour.
@@ -247,7 +259,7 @@ Public Class frmViewer
               
             End If
 
-            Dim restr As XmlSchemaSimpleTypeRestriction = simple.Content
+            Dim restr As XmlSchemaSimpleTypeRestriction = TryCast(simple.Content, XmlSchemaSimpleTypeRestriction)
             If restr IsNot Nothing Then
 
                 ' For an anySimpleType base, the built-in datatype is shown from its runtime class
@@ -269,7 +281,7 @@ Public Class frmViewer
 
             ' Optional elements are shown with a regular font
             If elem.MinOccurs = 0 Then
-                treeelem.NodeFont = New Font(TreeView1.Font, FontStyle.Regular)
+                treeelem.NodeFont = getOptionalFont()
             End If
 
             If color.IsEmpty = False Then
@@ -330,7 +342,8 @@ Public Class frmViewer
         enumerator = Annotation.Items.GetEnumerator()
 
         While (enumerator.MoveNext())
-            Dim currentDoc As XmlSchemaDocumentation = enumerator.Current
+            Dim currentDoc As XmlSchemaDocumentation = TryCast(enumerator.Current, XmlSchemaDocumentation)
+            If currentDoc Is Nothing Then Continue While
             ' Each documentation block contributes its markup text, one line per node.
             Dim nodes() As XmlNode = currentDoc.Markup
             For Each node As XmlNode In nodes
@@ -395,14 +408,13 @@ Public Class frmViewer
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         If dt.Rows.Count > 0 AndAlso MessageBox.Show("Felülírja a beolvasott szótár adatokat?", "", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Return
-        ' Rows are cleared before the dialog opens, so cancelling it still leaves an empty table.
-        dt.Rows.Clear()
+        ' Rows are cleared only after a file is chosen, so cancelling keeps the table.
         OpenFileDialog1.Title = "Szótár XML kiválasztása"
         OpenFileDialog1.Filter = "XML fájl(*.xml)|*.xml"
         OpenFileDialog1.FileName = Application.StartupPath + "\ISzotar.xml"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             If OpenFileDialog1.FileName.EndsWith("xml") Then
-
+                dt.Rows.Clear()
                 GetSzotarXml(OpenFileDialog1.FileName)
             End If
         End If
@@ -410,7 +422,12 @@ Public Class frmViewer
 
     Private Sub GetSzotarXml(ByVal filename As String)
         ' ReadXml appends to the rows already in the table and does not clear them.
-        dt.ReadXml(filename)
+        Try
+            dt.ReadXml(filename)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Return
+        End Try
         DataGridView1.DataSource = dt
         TabControl1.SelectedTab = TabPage2
         ToolStripButton1.Enabled = False
@@ -420,7 +437,7 @@ Public Class frmViewer
 
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        If IO.File.Exists(Application.StartupPath + "\InvoiceDefs\ISzotar.xsd") OrElse IO.File.Exists(Application.StartupPath + "\InvoiceDefs\ISzotar.xsd") Then
+        If IO.File.Exists(Application.StartupPath + "\InvoiceDefs\ISzotar.xsd") OrElse IO.File.Exists(Application.StartupPath + "\InvoiceDefs\ISzotar.xml") Then
             If MessageBox.Show("Felülírja a mentett szótár adatokat?", "", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Return
         End If
         SaveFileDialog1.Filter = "XML fájl|*.xml"
