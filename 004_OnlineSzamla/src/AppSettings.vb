@@ -556,7 +556,7 @@ Public Class AppSettings
                     conn.Open()
                     Using reader As SqlClient.SqlDataReader = command.ExecuteReader()
                         While (reader.Read())
-                            sPrefs = reader("navonlineparam")
+                            sPrefs = If(reader.IsDBNull(reader.GetOrdinal("navonlineparam")), Nothing, CStr(reader("navonlineparam")))
                         End While
                     End Using
                 End Using
