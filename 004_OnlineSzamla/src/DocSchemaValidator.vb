@@ -42,9 +42,11 @@ Public Class DocSchemaValidator
 
 
         Try
-            xSchema = XmlSchema.Read(XmlReader.Create(schemaFile), _
-                         New ValidationEventHandler( _
-                                AddressOf Schema_ValidationEventHandler))
+            Using schemaReader As XmlReader = XmlReader.Create(schemaFile)
+                xSchema = XmlSchema.Read(schemaReader, _
+                             New ValidationEventHandler( _
+                                    AddressOf Schema_ValidationEventHandler))
+            End Using
 
 
         Catch e As Exception
@@ -72,8 +74,7 @@ Public Class DocSchemaValidator
 
 
     ''' <summary>
-    ''' strSchemaMess is not cleared here. Text left by an earlier call on the same instance stays
-    ''' in front of this call's messages, and "XML OK" is then never set.
+    ''' strSchemaMess is cleared at the start, so only this call's messages are returned.
     ''' </summary>
     Public Function ValidateStringAgainstSchema(ByVal xmlString As String, schema As String) As String
         ' Declare local objects.
@@ -81,6 +82,8 @@ Public Class DocSchemaValidator
         Dim sr As StringReader
         Dim settings As XmlReaderSettings
 
+
+        strSchemaMess = ""
 
         ValidationEventHandler = New ValidationEventHandler( _
               AddressOf Schema_ValidationEventHandler)
@@ -90,7 +93,9 @@ Public Class DocSchemaValidator
         settings = New XmlReaderSettings()
 
         '1 - az XMLSchema Set létrehozásának sorrendje nem cserélhető fel!!!
-        settings.Schemas.Add(XmlSchema.Read(XmlReader.Create(schema, New System.Xml.XmlReaderSettings() With {.XmlResolver = Nothing}), New ValidationEventHandler(AddressOf Schema_ValidationEventHandler)))
+        Using schemaReader As XmlReader = XmlReader.Create(schema, New System.Xml.XmlReaderSettings() With {.XmlResolver = Nothing})
+            settings.Schemas.Add(XmlSchema.Read(schemaReader, New ValidationEventHandler(AddressOf Schema_ValidationEventHandler)))
+        End Using
 
         ' Set the validation type to Schema.
         settings.ValidationType = ValidationType.Schema
@@ -143,7 +148,7 @@ Public Class DocSchemaValidator
     ''' <summary>
     ''' The file checks return fixed messages for missing files. Schema reading and reader creation
     ''' sit outside the Try, so an invalid XSD or unreadable XML file throws to the caller. As
-    ''' above, strSchemaMess keeps text from earlier calls.
+    ''' above, strSchemaMess is cleared at the start.
     ''' </summary>
     Public Function ValidateAgainstSchema(xdoc As String, schema As String) As String
         If Not System.IO.File.Exists(xdoc) Then
@@ -157,6 +162,8 @@ Public Class DocSchemaValidator
         Dim settings As XmlReaderSettings
 
 
+        strSchemaMess = ""
+
         ValidationEventHandler = New ValidationEventHandler(AddressOf Schema_ValidationEventHandler)
 
         ' Initialize the XmlReaderSettings object.
@@ -164,7 +171,9 @@ Public Class DocSchemaValidator
         settings = New XmlReaderSettings()
         ' The schema reader gets no resolver, so it fetches no external DTD or entities while
         ' reading the XSD.
-        settings.Schemas.Add(XmlSchema.Read(XmlReader.Create(schema, New System.Xml.XmlReaderSettings() With {.XmlResolver = Nothing}), New ValidationEventHandler(AddressOf Schema_ValidationEventHandler)))
+        Using schemaReader As XmlReader = XmlReader.Create(schema, New System.Xml.XmlReaderSettings() With {.XmlResolver = Nothing})
+            settings.Schemas.Add(XmlSchema.Read(schemaReader, New ValidationEventHandler(AddressOf Schema_ValidationEventHandler)))
+        End Using
 
 
         ' Set the validation type to Schema.
