@@ -36,7 +36,8 @@ Public Class SzlaQueryInvoiceChainDigestRequest
     Private _response As String = String.Empty
 
     ''' <summary>
-    ''' Only text containing "&lt;?xml", in any letter case, is parsed. Other error text is still
+    ''' Only text containing "&lt;?xml", in any letter case, with a GeneralErrorResponse root is
+    ''' parsed. Other error text is still
     ''' stored here, but GeneralError keeps its previous value.
     ''' </summary>
     <XmlIgnore>
@@ -165,8 +166,10 @@ Public Class SzlaQueryInvoiceChainDigestRequest
             Dim info As XmlSerializer
             info = New XmlSerializer(GetType(GeneralErrorResponse))
 
-            Using reader As TextReader = New StringReader(Me.errorresponse)
-                GeneralError = CType(info.Deserialize(reader), GeneralErrorResponse)
+            Using reader As XmlReader = XmlReader.Create(New StringReader(Me.errorresponse))
+                If (info.CanDeserialize(reader)) Then
+                    GeneralError = CType(info.Deserialize(reader), GeneralErrorResponse)
+                End If
             End Using
         End If
     End Sub
