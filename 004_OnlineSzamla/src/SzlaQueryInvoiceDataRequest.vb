@@ -184,7 +184,7 @@ Public Class SzlaQueryInvoiceDataRequest
             End If
             For Each digest As InvoiceDigestType In Me.digestList
                 stringBuilder.Append(digest.invoiceNumber + delimiter)
-                stringBuilder.Append([Enum].GetName(GetType(InvoiceOperationType), digest.invoiceOperation) + delimiter)
+                stringBuilder.Append([Enum].GetName(GetType(ManageInvoiceOperationType), digest.invoiceOperation) + delimiter)
                 stringBuilder.Append([Enum].GetName(GetType(InvoiceCategoryType), digest.invoiceCategory) + delimiter)
                 ' Dates and amounts use the current culture. A decimal separator equal to the
                 ' delimiter would split an amount into two fields.
