@@ -156,12 +156,12 @@ Public Class SzlaQueryTaxpayer : Inherits QueryTaxpayerRequest : Implements NavI
     Public GeneralException As GeneralExceptionResponse
     Public ReadOnly Property isValidTaxpayer As Boolean
         Get
-            Return IIf(TaxPayer IsNot Nothing, TaxPayer.taxpayerValidity, False)
+            Return If(TaxPayer IsNot Nothing, TaxPayer.taxpayerValidity, False)
         End Get
     End Property
     Public ReadOnly Property infoDate As DateTime
         Get
-            Return IIf(TaxPayer IsNot Nothing, TaxPayer.infoDate, Nothing)
+            Return If(TaxPayer IsNot Nothing, TaxPayer.infoDate, Nothing)
         End Get
     End Property
     Private _decodedExchangeToken As String = String.Empty
@@ -220,33 +220,35 @@ Public Class SzlaQueryTaxpayer : Inherits QueryTaxpayerRequest : Implements NavI
         Return list.ToArray
     End Function
     ''' <summary>
-    ''' Writes one fixed header line and one data row. Every field, the last included, ends with
-    ''' ";", and Nothing becomes an empty field. Any exception returns "".
+    ''' Writes an optional header line and one data row. Every field, the last included, ends with
+    ''' the delimiter, and Nothing becomes an empty field. Any exception returns "".
     ''' </summary>
     Public Function getTayPayerDatasDelimited(Optional ByVal header As Boolean = True, Optional ByVal delimiter As String = ";") As String
         Dim sb As New System.Text.StringBuilder
         Dim taxDatas As New taxPayerDatas
         taxDatas = getTaxPayerDatas()
         Try
-            sb.AppendLine("taxpayerValidity;taxNumber;taxpayerName;countryCode;postalCode;city;streetName;publicPlaceCategory;number;building;staircase;floor;door")
+            If header Then
+                sb.AppendLine("taxpayerValidity;taxNumber;taxpayerName;countryCode;postalCode;city;streetName;publicPlaceCategory;number;building;staircase;floor;door".Replace(";", delimiter))
+            End If
 
             With taxDatas
-                sb.Append(IIf(.taxPayerValidity, "Valid", "Invalid") + ";")
+                sb.Append(IIf(.taxPayerValidity, "Valid", "Invalid") + delimiter)
                 ' This column takes the tax number sent in the request, not the one from the
                 ' reply.
-                sb.Append(If(Me.taxNumber, String.Empty) & ";")
-                sb.Append(If(.taxpayerName, String.Empty) & ";")
-                sb.Append(If(.countryCode, String.Empty) & ";")
-                sb.Append(If(.postalCode, String.Empty) & ";")
-                sb.Append(If(.city, String.Empty) & ";")
+                sb.Append(If(Me.taxNumber, String.Empty) & delimiter)
+                sb.Append(If(.taxpayerName, String.Empty) & delimiter)
+                sb.Append(If(.countryCode, String.Empty) & delimiter)
+                sb.Append(If(.postalCode, String.Empty) & delimiter)
+                sb.Append(If(.city, String.Empty) & delimiter)
 
-                sb.Append(If(.streetName, String.Empty) & ";")
-                sb.Append(If(.publicPlaceCategory, String.Empty) & ";")
-                sb.Append(If(.number, String.Empty) & ";")
-                sb.Append(If(.building, String.Empty) & ";")
-                sb.Append(If(.staircase, String.Empty) & ";")
-                sb.Append(If(.floor, String.Empty) & ";")
-                sb.Append(If(.door, String.Empty) & ";")
+                sb.Append(If(.streetName, String.Empty) & delimiter)
+                sb.Append(If(.publicPlaceCategory, String.Empty) & delimiter)
+                sb.Append(If(.number, String.Empty) & delimiter)
+                sb.Append(If(.building, String.Empty) & delimiter)
+                sb.Append(If(.staircase, String.Empty) & delimiter)
+                sb.Append(If(.floor, String.Empty) & delimiter)
+                sb.Append(If(.door, String.Empty) & delimiter)
             End With
             Return sb.ToString
         Catch ex As Exception
