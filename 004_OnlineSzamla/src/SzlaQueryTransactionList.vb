@@ -267,8 +267,8 @@ Public Class SzlaQueryTransactionList : Inherits QueryTransactionListRequestType
                 ' Seven column names for the seven values written per row. originalRequestVersion
                 ' appears twice because the value is written once as its number and once as its
                 ' enum name.
-                sb.Append("insDate;insCusUser;source;transactionId;originalRequestVersion;")
-                sb.AppendLine("originalRequestVersion;itemCount")
+                sb.Append("insDate" & delimiter & "insCusUser" & delimiter & "source" & delimiter & "transactionId" & delimiter & "originalRequestVersion" & delimiter)
+                sb.AppendLine("originalRequestVersion" & delimiter & "itemCount")
             End If
             For Each trans As TransactionType In Me.transaction
                 ' The "s" format gives seconds with no fraction or zone, so ".000Z" is appended.
