@@ -325,7 +325,9 @@ Public Class SzlaQueryTransactionStatus : Inherits QueryTransactionStatusRequest
     ''' Converts the list that getProcessingResult builds fresh on this call.
     ''' </summary>
     Public Function getProcessingResultArray() As StatusResultType()
-        Return getProcessingResult.ToArray
+        Dim results As List(Of StatusResultType) = getProcessingResult()
+        If results Is Nothing Then Return New StatusResultType() {}
+        Return results.ToArray
     End Function
 
 End Class
