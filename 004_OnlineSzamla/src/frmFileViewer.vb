@@ -59,11 +59,9 @@ Public Class frmFileViewer
 
     End Sub
     Private Sub ShowXML(myString As String)
-        Dim ascii As New ASCIIEncoding()
+        Dim utf8 As New UTF8Encoding()
 
-        ' ASCIIEncoding turns each non-ASCII character into "?" before parsing, so accented text
-        ' shows as question marks.
-        Dim Bytes As Byte() = ascii.GetBytes(myString)
+        Dim Bytes As Byte() = utf8.GetBytes(myString)
         Dim ms As New MemoryStream(Bytes)
         XML2Rtb(ms, RichTextBox1)
 
@@ -77,6 +75,7 @@ Public Class frmFileViewer
         Dim fileReader As New BinaryReader(File.OpenRead(filename))
 
         Dim fileBytes As Byte() = fileReader.ReadBytes(CInt(fileReader.BaseStream.Length))
+        fileReader.Close()
 
         Dim ms As New MemoryStream(fileBytes, 0, fileBytes.Length)
 
@@ -101,9 +100,9 @@ Public Class frmFileViewer
         While xmlR.Read()
             Select Case xmlR.NodeType
                 Case XmlNodeType.XmlDeclaration
-                    sb.Append("\cf2<")
+                    sb.Append("\cf2<?xml ")
                     sb.Append(xmlR.Value)
-                    sb.AppendLine(">\par")
+                    sb.AppendLine("?>\par")
                 Case XmlNodeType.Element
 
                     ' A start tag right after another start tag needs its own line first. After an
@@ -113,6 +112,7 @@ Public Class frmFileViewer
                     End If
                     isStartElement = True
                     justOnOpeningElement = False
+                    Dim isEmpty As Boolean = xmlR.IsEmptyElement
                     If (level > 0) Then
                         sb.Append(New [String](ControlChars.Tab, level))
                     End If
@@ -121,21 +121,27 @@ Public Class frmFileViewer
                     level += 1
                     sb.Append("\cf2<")
                     sb.Append("\cf3")
-                    sb.Append(xmlR.Name)
+                    sb.Append(RtfEscape(xmlR.Name))
                     If xmlR.AttributeCount > 0 Then
                         For i As Integer = 0 To xmlR.AttributeCount - 1
                             ' set position to the next attribute
                             xmlR.MoveToAttribute(i)
                             sb.Append(" \cf2")
-                            sb.Append(" " + xmlR.Name)
+                            sb.Append(" " + RtfEscape(xmlR.Name))
                             sb.Append("=\b")
-                            sb.Append(" """ + xmlR.Value + """\b0 ")
+                            sb.Append(" """ + RtfEscape(xmlR.Value) + """\b0 ")
                         Next
                     End If
-                    sb.Append("\cf2>")
+                    If isEmpty Then
+                        level -= 1
+                        isStartElement = False
+                        sb.AppendLine("\cf2/>\par")
+                    Else
+                        sb.Append("\cf2>")
+                    End If
                 Case XmlNodeType.Text
                     sb.Append("\cf1\b ")
-                    sb.Append(xmlR.Value)
+                    sb.Append(RtfEscape(xmlR.Value))
                     sb.Append("\b0 ")
                     ' This flag records that text followed a start tag. The closing tag then stays
                     ' on the same line without indentation.
@@ -153,7 +159,7 @@ Public Class frmFileViewer
                     isStartElement = False
                     justOnOpeningElement = False
                     sb.Append("\cf2</\cf3")
-                    sb.Append(xmlR.Name)
+                    sb.Append(RtfEscape(xmlR.Name))
                     sb.AppendLine("\cf2>\par")
             End Select
         End While
@@ -163,6 +169,14 @@ Public Class frmFileViewer
         ' Setting Rtf replaces the whole box content.
         rtb.Rtf = sb.ToString()
     End Sub
+
+    Private Function RtfEscape(value As String) As String
+        Dim escaped As New StringBuilder
+        For Each c As Char In value.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+            If AscW(c) > 127 Then escaped.Append("\u" & (AscW(c) - If(AscW(c) > 32767, 65536, 0)) & "?") Else escaped.Append(c)
+        Next
+        Return escaped.ToString
+    End Function
 
     Private Function PrettyXML(XMLString As String) As String
 
