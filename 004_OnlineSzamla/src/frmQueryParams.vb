@@ -181,7 +181,7 @@ Public Class frmQueryParams
         If DataGridView1.SelectedRows.Count > 0 Then
             Dim curParam As Param = params.Find(Function(p As Param) p.Name = DataGridView1.SelectedRows(0).Cells("feltetel").Value.ToString)
             If Not curParam.Default Then
-                DataGridView1.Rows.RemoveAt(DataGridView1.CurrentRow.Index)
+                DataGridView1.Rows.Remove(DataGridView1.SelectedRows(0))
             End If
         End If
     End Sub
