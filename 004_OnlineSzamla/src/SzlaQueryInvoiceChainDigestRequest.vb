@@ -182,7 +182,7 @@ Public Class SzlaQueryInvoiceChainDigestRequest
         Return Me.digestList
     End Function
     ''' <summary>
-    ''' Header names are always joined with ";", whatever delimiter is passed. Each row ends with
+    ''' Header names are joined with the delimiter, as the rows are. Each row ends with
     ''' the index and no trailing delimiter, e.g. "...;T1;3". An enum value with no defined name
     ''' gives an empty field. Any exception, including a digestList of Nothing, returns "" instead
     ''' of partial text.
@@ -195,9 +195,9 @@ Public Class SzlaQueryInvoiceChainDigestRequest
         Try
             Dim stringBuilder As New System.Text.StringBuilder
             If (header) Then
-                stringBuilder.Append("invoiceNumber;invoiceOperation;invoiceCategory;invoiceIssueDate;customerTaxNumber;")
-                stringBuilder.Append("paymentMethod;invoiceAppearance;source;invoiceDelivery;currency;")
-                stringBuilder.AppendLine("invoiceNetAmount;invoiceVatAmountHUF;transactionId;index")
+                stringBuilder.Append("invoiceNumber;invoiceOperation;invoiceCategory;invoiceIssueDate;customerTaxNumber;".Replace(";", delimiter))
+                stringBuilder.Append("paymentMethod;invoiceAppearance;source;invoiceDelivery;currency;".Replace(";", delimiter))
+                stringBuilder.AppendLine("invoiceNetAmount;invoiceVatAmountHUF;transactionId;index".Replace(";", delimiter))
             End If
             For Each digest As InvoiceDigestType In Me.digestList
                 stringBuilder.Append(digest.invoiceNumber + delimiter)

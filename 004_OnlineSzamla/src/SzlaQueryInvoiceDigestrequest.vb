@@ -218,8 +218,7 @@ Public Class SzlaQueryInvoiceDigestrequest
     End Function
 
     ''' <summary>
-    ''' The header row is fixed text separated by semicolons. The delimiter argument applies only to
-    ''' data rows.
+    ''' The header row is separated by the delimiter, as the data rows are.
     ''' </summary>
     Function getDigestListDelimited(Optional header As Boolean = True, Optional delimiter As String = ";") As String
         Try
@@ -229,10 +228,10 @@ Public Class SzlaQueryInvoiceDigestrequest
 
             If header Then
 
-                sb.Append("invoiceNumber;invoiceOperation;invoiceCategory;invoiceIssueDate;")
-                sb.Append("supplierTaxNumber;supplierName;customerTaxNumber;customerName;")
-                sb.Append("paymentMethod;paymentDate;invoiceAppearance;source;invoiceDeliveryDate;currency;")
-                sb.AppendLine("invoiceNetAmount;invoiceNetAmountHUF;invoiceVatAmount;invoiceVatAmountHUF;transactionId;index;insDate")
+                sb.Append("invoiceNumber;invoiceOperation;invoiceCategory;invoiceIssueDate;".Replace(";", delimiter))
+                sb.Append("supplierTaxNumber;supplierName;customerTaxNumber;customerName;".Replace(";", delimiter))
+                sb.Append("paymentMethod;paymentDate;invoiceAppearance;source;invoiceDeliveryDate;currency;".Replace(";", delimiter))
+                sb.AppendLine("invoiceNetAmount;invoiceNetAmountHUF;invoiceVatAmount;invoiceVatAmountHUF;transactionId;index;insDate".Replace(";", delimiter))
 
             End If
 
@@ -283,7 +282,7 @@ Public Class SzlaQueryInvoiceDigestrequest
         Dim sb As New StringBuilder
         Try
             With DigestResult
-                sb.AppendLine("insdate;insCusUser;source;transactionId;originalInvoiceNumber;modificationIssueDate;modificationTimestamp;modifyWithoutMaster;lastModificationReference;compressedContentIndicator")
+                If header Then sb.AppendLine("insdate;insCusUser;source;transactionId;originalInvoiceNumber;modificationIssueDate;modificationTimestamp;modifyWithoutMaster;lastModificationReference;compressedContentIndicator".Replace(";", delimiter))
             End With
 
             Return sb.ToString

@@ -220,8 +220,8 @@ Public Class SzlaQueryTaxpayer : Inherits QueryTaxpayerRequest : Implements NavI
         Return list.ToArray
     End Function
     ''' <summary>
-    ''' Writes an optional header line and one data row. Every field, the last included, ends with
-    ''' the delimiter, and Nothing becomes an empty field. Any exception returns "".
+    ''' Writes an optional header line and one data row of as many fields, joined by the delimiter;
+    ''' Nothing becomes an empty field. Any exception returns "".
     ''' </summary>
     Public Function getTayPayerDatasDelimited(Optional ByVal header As Boolean = True, Optional ByVal delimiter As String = ";") As String
         Dim sb As New System.Text.StringBuilder
@@ -248,7 +248,7 @@ Public Class SzlaQueryTaxpayer : Inherits QueryTaxpayerRequest : Implements NavI
                 sb.Append(If(.building, String.Empty) & delimiter)
                 sb.Append(If(.staircase, String.Empty) & delimiter)
                 sb.Append(If(.floor, String.Empty) & delimiter)
-                sb.Append(If(.door, String.Empty) & delimiter)
+                sb.Append(If(.door, String.Empty))
             End With
             Return sb.ToString
         Catch ex As Exception

@@ -161,6 +161,8 @@ Public Class ServiceTests
         Assert.Contains(number & "-S;STORNO;", chain)
         Dim rows = chain.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.All(rows, Sub(row) Assert.Equal(rows(0).Split(";"c).Length, row.Split(";"c).Length))
+        rows = request.getDigestListDelimited(True, vbTab).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.All(rows, Sub(row) Assert.Equal(14, row.Split(CChar(vbTab)).Length))
     End Sub
 
     <Fact>
@@ -185,6 +187,9 @@ Public Class ServiceTests
         Assert.True(request.isValidTaxpayer)
         Assert.Equal("12345678-2-41", request.getTaxPayerDatas().taxPayerTaxNumber)
         Assert.StartsWith("Valid;12345678;Minta Szolgáltató Kft.;HU;1051;Budapest;", request.getTayPayerDatasDelimited().Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)(1))
+        Dim row = request.getTayPayerDatasDelimited(False, vbTab)
+        Assert.StartsWith("Valid" & vbTab & "12345678" & vbTab, row)
+        Assert.Equal(13, row.Split(CChar(vbTab)).Length)
     End Sub
 
 End Class
