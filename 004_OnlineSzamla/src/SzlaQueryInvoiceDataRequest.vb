@@ -73,13 +73,20 @@ Public Class SzlaQueryInvoiceDataRequest
         End Get
     End Property
     ''' <summary>
-    ''' The invoiceData bytes are decoded as UTF-8 before formatting. Returns "" when the reply has
+    ''' The invoiceData bytes, unzipped when the reply marks them compressed, are decoded as UTF-8 before formatting. Returns "" when the reply has
     ''' no invoiceDataResult, and fails if no reply has been parsed yet.
     ''' </summary>
     Public ReadOnly Property invoiceXML As String
         Get
             If Me.InvoiceData.invoiceDataResult IsNot Nothing Then
-                Return Utils.PrettyXML(Encoding.UTF8.GetString(Me.InvoiceData.invoiceDataResult.invoiceData))
+                Dim data As Byte() = Me.InvoiceData.invoiceDataResult.invoiceData
+                If Me.InvoiceData.invoiceDataResult.compressedContentIndicator Then
+                    Using unzip As New Compression.GZipStream(New MemoryStream(data), Compression.CompressionMode.Decompress), unzipped As New MemoryStream
+                        unzip.CopyTo(unzipped)
+                        data = unzipped.ToArray
+                    End Using
+                End If
+                Return Utils.PrettyXML(Encoding.UTF8.GetString(data))
             End If
             Return String.Empty
         End Get
@@ -166,7 +173,7 @@ Public Class SzlaQueryInvoiceDataRequest
         Return Me.digestList
     End Function
     ''' <summary>
-    ''' Header names are always joined with ";". Each row ends with the index and no trailing
+    ''' Header names are joined with the delimiter. Each row ends with the index and no trailing
     ''' delimiter. An enum value with no defined name gives an empty field. Any exception, including
     ''' a digestList of Nothing, returns "".
     ''' </summary>
@@ -178,9 +185,9 @@ Public Class SzlaQueryInvoiceDataRequest
         Try
             Dim stringBuilder As New System.Text.StringBuilder
             If (header) Then
-                stringBuilder.Append("invoiceNumber;invoiceOperation;invoiceCategory;invoiceIssueDate;customerTaxNumber;")
-                stringBuilder.Append("paymentMethod;invoiceAppearance;source;invoiceDelivery;currency;")
-                stringBuilder.AppendLine("invoiceNetAmount;invoiceVatAmountHUF;transactionId;index")
+                stringBuilder.Append("invoiceNumber;invoiceOperation;invoiceCategory;invoiceIssueDate;customerTaxNumber;".Replace(";", delimiter))
+                stringBuilder.Append("paymentMethod;invoiceAppearance;source;invoiceDelivery;currency;".Replace(";", delimiter))
+                stringBuilder.AppendLine("invoiceNetAmount;invoiceVatAmountHUF;transactionId;index".Replace(";", delimiter))
             End If
             For Each digest As InvoiceDigestType In Me.digestList
                 stringBuilder.Append(digest.invoiceNumber + delimiter)
@@ -221,8 +228,7 @@ Public Class SzlaQueryInvoiceDataRequest
 
             Me.invoiceResult = Me.InvoiceData.invoiceDataResult
             With Me.invoiceResult
-                ' This header line is written on every call, with ";" between names.
-                stringBuilder.AppendLine("insdate;insCusUser;source;transactionId;index;batcindex;originalrequestversion;compressedContentIndicator")
+                If header Then stringBuilder.AppendLine("insdate;insCusUser;source;transactionId;index;batcindex;originalrequestversion;compressedContentIndicator".Replace(";", delimiter))
                 ' The & operator turns Nothing into an empty field, and numbers and dates into
                 ' current-culture text.
                 stringBuilder.Append(.auditData.insdate & delimiter)
