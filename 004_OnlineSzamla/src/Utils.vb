@@ -165,6 +165,7 @@ Public Class Utils
                     'View csendezve teljes XMLbe foglalva, "egyéb" hiba eset:
                     e.errorresponse = GenerateGeneralErrorXML(CType(CType(ex.Response, System.Net.HttpWebResponse).StatusCode, String), ex.Message)
                 End If
+                ex.Response.Close()
             Else
                 ' Failures without an HTTP response, such as name resolution or timeout, report
                 ' the WebExceptionStatus number as the errorCode.
@@ -351,8 +352,8 @@ Public Class Utils
 
         err.AppendLine("<result>")
         err.AppendLine("<funcCode>ERROR</funcCode>")
-        err.AppendLine("<errorCode>" & code & "</errorCode>")
-        err.AppendLine("<message>" & message & "</message>")
+        err.AppendLine("<errorCode>" & Security.SecurityElement.Escape(code) & "</errorCode>")
+        err.AppendLine("<message>" & Security.SecurityElement.Escape(message) & "</message>")
         err.AppendLine("</result>")
         err.AppendLine("</GeneralErrorResponse>")
         Return err.ToString
@@ -377,8 +378,8 @@ Public Class Utils
                         {.funcCode = r.GeneralError.result.funcCode, _
                          .errorCode = r.GeneralError.result.errorCode, _
                          .message = r.GeneralError.result.message, _
-                         .validationResultCode = CType(item.validationResultCode - 1, OnlineSzamla.BusinessResultCodeType), _
-                         .validationResult = System.Enum.GetName(GetType(OnlineSzamla.BusinessResultCodeType), item.validationResultCode - 1), _
+                         .validationResultCode = CType(Math.Max(item.validationResultCode - 1, OnlineSzamla.BusinessResultCodeType.ERROR), OnlineSzamla.BusinessResultCodeType), _
+                         .validationResult = System.Enum.GetName(GetType(OnlineSzamla.BusinessResultCodeType), Math.Max(item.validationResultCode - 1, OnlineSzamla.BusinessResultCodeType.ERROR)), _
                          .validationMessage = item.message, _
                          .validationErrorCode = item.validationErrorCode _
                          })
@@ -425,7 +426,7 @@ Public Class Utils
 
             Dim delimited As New System.Text.StringBuilder
             If header = True Then
-                delimited.AppendLine("funcCode;errorCode;message;validationResultCode;technicalMessage")
+                delimited.AppendLine("funcCode;errorCode;message;validationResultCode;technicalMessage".Replace(";", delimiter))
             End If
             For Each item As ErrorMessages In err
                 delimited.Append(System.Enum.GetName(GetType(OnlineSzamla.FunctionCodeType), item.funcCode) & delimiter)
@@ -551,7 +552,7 @@ Public Class Utils
             End If
 
             If Array Then
-                arInd = arInd.Replace("[", "").Replace("]", "")
+                arInd = arInd.Replace("[", "").Replace("]", "").Replace("(", "").Replace(")", "")
                 ' *** Handle Array and Collection values by calling the Item/get_Item method of the object
                 If TypeOf objResult Is System.Array Then
                     Dim x As Integer = -1
@@ -679,7 +680,7 @@ Public Class Utils
             objResult = DirectCast(Member, FieldInfo).GetValue(Parent)
         End If
         If Array Then
-            arInd = arInd.Replace("[", "(").Replace("]", ")")
+            arInd = arInd.Replace("[", "").Replace("]", "").Replace("(", "").Replace(")", "")
             ' *** Handle Array and Collection values by calling the Item/get_Item method of the object
             If TypeOf objResult Is System.Array Then
                 Dim x As Integer = -1
@@ -872,7 +873,7 @@ Public Class Utils
     Public Shared Sub Settings(ByVal settings As AppSettings)
 
         If settings Is Nothing Then
-            My.Settings.OnlineSzamlaSettings.Load()
+            My.Settings.OnlineSzamlaSettings = My.Settings.OnlineSzamlaSettings.Load()
             settings = My.Settings.OnlineSzamlaSettings
         End If
 
@@ -897,7 +898,7 @@ Public Class Utils
                                 , ByVal command As String())
 
         If settings Is Nothing Then
-            My.Settings.OnlineSzamlaSettings.Load(connection, command(0))
+            My.Settings.OnlineSzamlaSettings = My.Settings.OnlineSzamlaSettings.Load(connection, command(0))
             settings = My.Settings.OnlineSzamlaSettings
         End If
 
