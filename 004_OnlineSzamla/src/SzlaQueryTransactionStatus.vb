@@ -293,10 +293,10 @@ Public Class SzlaQueryTransactionStatus : Inherits QueryTransactionStatusRequest
                         statusRes.index = _processingResult.index
                         statusRes.invoiceStatus = _processingResult.invoiceStatus
                         ' The technical code's underlying value minus one is stored as a
-                        ' BusinessResultCodeType; for example 2 becomes 1. This relies on the two
-                        ' enums' members lining up one place apart.
-                        statusRes.validationResultCode = _BusinessValidationResult.validationResultCode - 1
-                        statusRes.validationResult = System.Enum.GetName(GetType(BusinessResultCodeType), _BusinessValidationResult.validationResultCode - 1)
+                        ' BusinessResultCodeType: ERROR stays ERROR, and CRITICAL, which has no
+                        ' business code below it, becomes ERROR too.
+                        statusRes.validationResultCode = Math.Max(_BusinessValidationResult.validationResultCode - 1, BusinessResultCodeType.ERROR)
+                        statusRes.validationResult = System.Enum.GetName(GetType(BusinessResultCodeType), statusRes.validationResultCode)
                         statusRes.validationErrorCode = _BusinessValidationResult.validationErrorCode
                         statusRes.message = _BusinessValidationResult.message
                         statusRes.invoiceNumber = invoiceNumber
