@@ -18,7 +18,7 @@ Public Class CalendarCell
         ' editor.
         Dim ctl As CalendarEditingControl = DirectCast(DataGridView.EditingControl, CalendarEditingControl)
         ' Use the default row value when Value property is null.
-        If Me.Value Is Nothing Then
+        If Me.Value Is Nothing OrElse IsDBNull(Me.Value) Then
             ' A DateTimePicker always holds some date. An empty cell is therefore shown blank with
             ' a single-space custom format instead.
             ctl.Format = DateTimePickerFormat.Custom

@@ -15,8 +15,8 @@ Class CalendarEditingControl
     ' property.
     Public Property EditingControlFormattedValue() As Object Implements IDataGridViewEditingControl.EditingControlFormattedValue
         Get
-            ' While the picker is blank, this still returns its hidden date. The cell is emptied
-            ' only by the Delete key, which sets CurrentCell.Value directly.
+            ' A blanked picker (Delete) gives an empty string, so ending the edit keeps the cell empty.
+            If Me.Format = DateTimePickerFormat.Custom AndAlso Me.CustomFormat = " " Then Return String.Empty
             Return Me.Value.ToShortDateString()
         End Get
         Set(ByVal value As Object)
