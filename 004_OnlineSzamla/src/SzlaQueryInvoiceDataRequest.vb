@@ -37,8 +37,8 @@ Public Class SzlaQueryInvoiceDataRequest
     Private _response As String = String.Empty
 
     ''' <summary>
-    ''' Only text containing "&lt;?xml", in any letter case, is parsed. Other error text leaves
-    ''' GeneralError as it was.
+    ''' Only text containing "&lt;?xml", in any letter case, with a GeneralErrorResponse root is
+    ''' parsed. Other error text leaves GeneralError as it was.
     ''' </summary>
     <XmlIgnore>
     Public Property errorresponse As String Implements NavInterface.errorresponse
@@ -159,8 +159,10 @@ Public Class SzlaQueryInvoiceDataRequest
             Dim info As XmlSerializer
             info = New XmlSerializer(GetType(GeneralErrorResponse))
 
-            Using reader As TextReader = New StringReader(Me.errorresponse)
-                GeneralError = CType(info.Deserialize(reader), GeneralErrorResponse)
+            Using reader As XmlReader = XmlReader.Create(New StringReader(Me.errorresponse))
+                If (info.CanDeserialize(reader)) Then
+                    GeneralError = CType(info.Deserialize(reader), GeneralErrorResponse)
+                End If
             End Using
         End If
     End Sub

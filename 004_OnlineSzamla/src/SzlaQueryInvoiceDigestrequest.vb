@@ -145,15 +145,16 @@ Public Class SzlaQueryInvoiceDigestrequest
         Dim responses As GeneralErrorResponse
 
 
-        ' The check for an XML declaration ignores case. Text without a declaration is ignored and
-        ' leaves GeneralError unchanged.
+        ' The check for an XML declaration ignores case. Text without a declaration, or with another
+        ' root than GeneralErrorResponse, is ignored and leaves GeneralError unchanged.
         If errorresponse.ToLower().Contains("<?xml") Then
 
             x = New XmlSerializer(GetType(GeneralErrorResponse))
-            Using tr As TextReader = New StringReader(errorresponse)
-                responses = CType(x.Deserialize(tr), GeneralErrorResponse)
-                Me.GeneralError = responses
-
+            Using tr As XmlReader = XmlReader.Create(New StringReader(errorresponse))
+                If x.CanDeserialize(tr) Then
+                    responses = CType(x.Deserialize(tr), GeneralErrorResponse)
+                    Me.GeneralError = responses
+                End If
             End Using
 
         Else
