@@ -288,17 +288,17 @@ Public Class SzlaQueryTransactionStatus : Inherits QueryTransactionStatusRequest
                 Next
             Else
                 If _processingResult.technicalValidationMessages IsNot Nothing Then
-                    For Each _BusinessValidationResult As TechnicalValidationResultType In _processingResult.technicalValidationMessages
+                    For Each _TechnicalValidationResult As TechnicalValidationResultType In _processingResult.technicalValidationMessages
                         Dim statusRes As New StatusResultType("TECHNICAL")
                         statusRes.index = _processingResult.index
                         statusRes.invoiceStatus = _processingResult.invoiceStatus
                         ' The technical code's underlying value minus one is stored as a
                         ' BusinessResultCodeType: ERROR stays ERROR, and CRITICAL, which has no
                         ' business code below it, becomes ERROR too.
-                        statusRes.validationResultCode = Math.Max(_BusinessValidationResult.validationResultCode - 1, BusinessResultCodeType.ERROR)
+                        statusRes.validationResultCode = Math.Max(_TechnicalValidationResult.validationResultCode - 1, BusinessResultCodeType.ERROR)
                         statusRes.validationResult = System.Enum.GetName(GetType(BusinessResultCodeType), statusRes.validationResultCode)
-                        statusRes.validationErrorCode = _BusinessValidationResult.validationErrorCode
-                        statusRes.message = _BusinessValidationResult.message
+                        statusRes.validationErrorCode = _TechnicalValidationResult.validationErrorCode
+                        statusRes.message = _TechnicalValidationResult.message
                         statusRes.invoiceNumber = invoiceNumber
                         list.Add(statusRes)
                     Next
