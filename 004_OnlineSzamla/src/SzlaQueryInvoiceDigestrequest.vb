@@ -142,7 +142,6 @@ Public Class SzlaQueryInvoiceDigestrequest
     Private Sub SetErrorObject()
 
         Dim x As XmlSerializer
-        Dim responses As GeneralErrorResponse
 
 
         ' The check for an XML declaration ignores case. Text without a declaration, or with another
@@ -152,8 +151,7 @@ Public Class SzlaQueryInvoiceDigestrequest
             x = New XmlSerializer(GetType(GeneralErrorResponse))
             Using tr As XmlReader = XmlReader.Create(New StringReader(errorresponse))
                 If x.CanDeserialize(tr) Then
-                    responses = CType(x.Deserialize(tr), GeneralErrorResponse)
-                    Me.GeneralError = responses
+                    Me.GeneralError = CType(x.Deserialize(tr), GeneralErrorResponse)
                 End If
             End Using
 
