@@ -73,8 +73,9 @@ Public Class SzlaQueryInvoiceDataRequest
         End Get
     End Property
     ''' <summary>
-    ''' The invoiceData bytes, unzipped when the reply marks them compressed, are decoded as UTF-8 before formatting. Returns "" when the reply has
-    ''' no invoiceDataResult, and fails if no reply has been parsed yet.
+    ''' The invoiceData bytes, unzipped when the reply marks them compressed, are decoded as UTF-8
+    ''' before formatting. Returns "" when the reply has no invoiceDataResult, and fails if no reply
+    ''' has been parsed yet.
     ''' </summary>
     Public ReadOnly Property invoiceXML As String
         Get

@@ -374,12 +374,13 @@ Public Class Utils
                 'Ha van ilyen, akkor üres a GeneralException
                 tb = r.getTechnicalValidationMessages
                 For Each item As OnlineSzamla.TechnicalValidationResultType In tb
+                    Dim businessCode = CType(Math.Max(item.validationResultCode - 1, OnlineSzamla.BusinessResultCodeType.ERROR), OnlineSzamla.BusinessResultCodeType)
                     err.Add(New ErrorMessages With _
                         {.funcCode = r.GeneralError.result.funcCode, _
                          .errorCode = r.GeneralError.result.errorCode, _
                          .message = r.GeneralError.result.message, _
-                         .validationResultCode = CType(Math.Max(item.validationResultCode - 1, OnlineSzamla.BusinessResultCodeType.ERROR), OnlineSzamla.BusinessResultCodeType), _
-                         .validationResult = System.Enum.GetName(GetType(OnlineSzamla.BusinessResultCodeType), Math.Max(item.validationResultCode - 1, OnlineSzamla.BusinessResultCodeType.ERROR)), _
+                         .validationResultCode = businessCode, _
+                         .validationResult = System.Enum.GetName(GetType(OnlineSzamla.BusinessResultCodeType), businessCode), _
                          .validationMessage = item.message, _
                          .validationErrorCode = item.validationErrorCode _
                          })
