@@ -631,6 +631,7 @@ namespace FamilyBudget
                         SaveXmlFiles(dataPath.DatabasePath, dataPath.BackupPath);
                     }
                 }
+                wBox.Stop();
             }
             catch (Exception ex)
             {

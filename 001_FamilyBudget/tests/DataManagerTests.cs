@@ -242,6 +242,7 @@ namespace FamilyBudget.Tests
                 Call(dlg, "ExecuteBackup");
             }
             Assert.Equal(16, Directory.GetFiles(backup).Length);
+            Assert.DoesNotContain(Application.OpenForms.Cast<Form>(), f => f.Text == "Adatok mentése");
 
             using (SelectSavedFilesBrowser browser = new SelectSavedFilesBrowser(backup))
             {
