@@ -110,6 +110,7 @@ Public Class Utils
             ' choice below reads the live setting, not the value cached by Initparams.
             If Utils.proxyUsed > 0 Then
                 Dim proxy As New WebProxy()
+                proxy.Address = New Uri(My.Settings.OnlineSzamlaSettings.proxy)
                 ' 1 means the logged-on Windows credentials; any other value means the stored
                 ' account and password.
                 If My.Settings.OnlineSzamlaSettings.proxyUsed = 1 Then
@@ -117,7 +118,7 @@ Public Class Utils
                 Else
                     proxy.Credentials = New NetworkCredential(My.Settings.OnlineSzamlaSettings.proxyAccount, My.Settings.OnlineSzamlaSettings.proxyPassword)
                 End If
-                My.Settings.OnlineSzamlaSettings.proxyLocalBypass = My.Settings.OnlineSzamlaSettings.proxyLocalBypass
+                proxy.BypassProxyOnLocal = My.Settings.OnlineSzamlaSettings.proxyLocalBypass
                 request.Proxy = proxy
             End If
             request.Method = "POST"
