@@ -71,7 +71,7 @@ Public Class frmQueryParams
             ' Only Default entries get a row up front. These rows also cannot be removed later
             ' (see Button2_Click).
             If Not elem.Default Then Continue For
-            AddRow(elem.Name, elem.Type, elem.Value)
+            AddRow(elem.Name, elem.Type, elem.Value, elem.SimpleType)
         Next
 
     End Sub
@@ -102,7 +102,7 @@ Public Class frmQueryParams
         Return res
     End Function
 
-    Private Function CreateAnswerCell(ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object) As DataGridViewCell
+    Private Function CreateAnswerCell(ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object, ByVal simpleType As String) As DataGridViewCell
         Dim res As DataGridViewCell = Nothing
         Select Case answerType
             Case OnlineSzamla.Emuns.AnswerType.YesNo
@@ -117,7 +117,14 @@ Public Class frmQueryParams
                 Return buttonCell
             Case OnlineSzamla.Emuns.AnswerType.Combo
                 res = New DataGridViewComboBoxCell()
-                CType(res, DataGridViewComboBoxCell).Items.AddRange(System.Enum.GetNames(GetType(SourceType)))
+                ' The values of the condition's simple type: the names of its enum, or the ISO 4217
+                ' codes for data:CurrencyType, which has no enum.
+                Dim valueType As Type = GetType(SourceType).Assembly.GetType(GetType(SourceType).Namespace & "." & simpleType.Substring(simpleType.IndexOf(":") + 1))
+                If valueType IsNot Nothing Then
+                    CType(res, DataGridViewComboBoxCell).Items.AddRange(System.Enum.GetNames(valueType))
+                Else
+                    CType(res, DataGridViewComboBoxCell).Items.AddRange(Globalization.CultureInfo.GetCultures(Globalization.CultureTypes.SpecificCultures).Select(Function(culture) New Globalization.RegionInfo(culture.Name).ISOCurrencySymbol).Distinct().OrderBy(Function(code) code).ToArray())
+                End If
             Case OnlineSzamla.Emuns.AnswerType.Calendar
                 Dim calendaCell As New CalendarCell()
                 calendaCell.ValueType = GetType(DateTime)
@@ -145,10 +152,10 @@ Public Class frmQueryParams
         Return res
     End Function
 
-    Private Sub AddRow(ByVal question As String, ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object)
+    Private Sub AddRow(ByVal question As String, ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object, ByVal simpleType As String)
         Dim newRow As New DataGridViewRow()
         newRow.Cells.Add(CreateQuestionCell(question))
-        newRow.Cells.Add(CreateAnswerCell(answerType, answerValue))
+        newRow.Cells.Add(CreateAnswerCell(answerType, answerValue, simpleType))
 
         DataGridView1.Rows.Add(newRow)
     End Sub
@@ -161,7 +168,7 @@ Public Class frmQueryParams
             ' runs on SelectionChangeCommitted, so choosing an item in the combo adds it at once.
             If gridRow.Cells("feltetel").Value.ToString() = CType(ComboBox1.SelectedItem, Param).Name Then Exit Sub
         Next
-        AddRow(CType(ComboBox1.SelectedItem, Param).Name, CType(ComboBox1.SelectedItem, Param).Type, CType(ComboBox1.SelectedItem, Param).Value)
+        AddRow(CType(ComboBox1.SelectedItem, Param).Name, CType(ComboBox1.SelectedItem, Param).Type, CType(ComboBox1.SelectedItem, Param).Value, CType(ComboBox1.SelectedItem, Param).SimpleType)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

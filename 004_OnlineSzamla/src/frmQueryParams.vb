@@ -78,7 +78,7 @@ Public Class frmQueryParams
         DataGridView1.Rows.Clear()
         For Each item As Param In params
             If item.Default Then
-                AddRow(item.Name, item.Type, item.Value)
+                AddRow(item.Name, item.Type, item.Value, item.SimpleType)
             End If
         Next
     End Sub
@@ -101,7 +101,7 @@ Public Class frmQueryParams
     ''' answerValue is used only for text cells. Checkbox, button and calendar cells start from
     ''' fixed values.
     ''' </summary>
-    Private Function CreateAnswerCell(ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object) As DataGridViewCell
+    Private Function CreateAnswerCell(ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object, ByVal simpleType As String) As DataGridViewCell
         Dim result As DataGridViewCell
 
         Select Case answerType
@@ -123,7 +123,14 @@ Public Class frmQueryParams
 
             Case Emuns.AnswerType.Combo
                 result = New DataGridViewComboBoxCell()
-                CType(result, DataGridViewComboBoxCell).Items.AddRange([Enum].GetNames(GetType(SourceType)))
+                ' The values of the condition's simple type: the names of its enum, or the ISO 4217
+                ' codes for data:CurrencyType, which has no enum.
+                Dim valueType As Type = GetType(SourceType).Assembly.GetType(GetType(SourceType).Namespace & "." & simpleType.Substring(simpleType.IndexOf(":") + 1))
+                If valueType IsNot Nothing Then
+                    CType(result, DataGridViewComboBoxCell).Items.AddRange([Enum].GetNames(valueType))
+                Else
+                    CType(result, DataGridViewComboBoxCell).Items.AddRange(Globalization.CultureInfo.GetCultures(Globalization.CultureTypes.SpecificCultures).Select(Function(culture) New Globalization.RegionInfo(culture.Name).ISOCurrencySymbol).Distinct().OrderBy(Function(code) code).ToArray())
+                End If
             Case Emuns.AnswerType.Calendar
                 Dim calendar As New CalendarCell
                 With calendar
@@ -154,10 +161,10 @@ Public Class frmQueryParams
         Return retList
     End Function
 
-    Private Sub AddRow(ByVal question As String, ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object)
+    Private Sub AddRow(ByVal question As String, ByVal answerType As Emuns.AnswerType, ByVal answerValue As Object, ByVal simpleType As String)
         Dim row As New DataGridViewRow()
         row.Cells.Add(CreateQuestionCell(question))
-        row.Cells.Add(CreateAnswerCell(answerType, answerValue))
+        row.Cells.Add(CreateAnswerCell(answerType, answerValue, simpleType))
 
         Me.DataGridView1.Rows.Add(row)
     End Sub
@@ -173,7 +180,7 @@ Public Class frmQueryParams
                 Return
             End If
         Next
-        AddRow(CType(ComboBox1.SelectedItem, Param).Name, CType(ComboBox1.SelectedItem, Param).Type, CType(ComboBox1.SelectedItem, Param).Value)
+        AddRow(CType(ComboBox1.SelectedItem, Param).Name, CType(ComboBox1.SelectedItem, Param).Type, CType(ComboBox1.SelectedItem, Param).Value, CType(ComboBox1.SelectedItem, Param).SimpleType)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
