@@ -65,6 +65,27 @@ namespace OnlineInvoice.Tests
                 Assert.Contains(amount, xml);
         }
 
+        [Theory]
+        [InlineData("SG", 100)]
+        [InlineData("MP", 200)]
+        [InlineData("KH", 300)]
+        [InlineData("CX", 400)]
+        public void InvoiceXmlOfASecondModificationOfTheSameInvoice(string pProduct, int pIds)
+        {
+            StandIns.Product(pProduct);
+            string reference = "UPDATE " + pProduct + "_Szamla SET EredetiSzamlaszam = @p0 WHERE Id = @p1";
+            StandIns.Execute(reference, pProduct + "-2025/0001", pIds + 5);
+            try
+            {
+                Assert.Contains("<modificationIndex>1</modificationIndex>", StandIns.Host("xml", (pIds + 4).ToString(), "STORNO"));
+                Assert.Contains("<modificationIndex>2</modificationIndex>", StandIns.Host("xml", (pIds + 5).ToString(), "MODIFY"));
+            }
+            finally
+            {
+                StandIns.Execute(reference, DBNull.Value, pIds + 5);
+            }
+        }
+
         [Fact]
         public void InvoiceXmlOfALineWithACategoryAndNoProductCode()
         {

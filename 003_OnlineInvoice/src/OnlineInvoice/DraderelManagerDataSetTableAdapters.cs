@@ -7,7 +7,7 @@ namespace OnlineInvoice.DraderelManagerDataSetTableAdapters
         public int Fill(DraderelManagerDataSet.SzamlaFejDataTable pTable, int pSzamlaId)
         {
             return FillTable(pTable, "SELECT s.Bankszamla, v.Adoszam, s.Szamlaszam, s.Kiallitva, s.Teljesitve, s.Fizhi, s.Netto, s.Afa, s.Brutto, " +
-                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam FROM KH_Szamla s JOIN KH_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
+                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam, (SELECT COUNT(*) FROM KH_Szamla m WHERE m.EredetiSzamlaszam = s.EredetiSzamlaszam AND m.Id <= s.Id) AS ModificationIndex FROM KH_Szamla s JOIN KH_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
                              new SqlParameter("@SzamlaId", pSzamlaId));
         }
     }

@@ -8,7 +8,7 @@ namespace OnlineInvoice.LorlaliaManagerDataSetTableAdapters
         public int Fill(LorlaliaManagerDataSet.SzamlaFejDataTable pTable, int pSzamlaId)
         {
             return FillTable(pTable, "SELECT s.Bankszamla, v.Adoszam, s.VoucherNum AS Szamlaszam, s.InvoiceDate AS Kiallitva, s.Teljesitve, s.Fizhi, s.Netto, s.Afa, s.Brutto, s.CurrencyId, s.CurrencyRate, " +
-                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam FROM CX_Szamla s JOIN CX_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
+                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam, (SELECT COUNT(*) FROM CX_Szamla m WHERE m.EredetiSzamlaszam = s.EredetiSzamlaszam AND m.Id <= s.Id) AS ModificationIndex FROM CX_Szamla s JOIN CX_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
                              new SqlParameter("@SzamlaId", pSzamlaId));
         }
     }

@@ -7,7 +7,7 @@ namespace OnlineInvoice.LorratraManagerDataSetTableAdapters
         public int Fill(LorratraManagerDataSet.SzamlaFejDataTable pTable, int pSzamlaId)
         {
             return FillTable(pTable, "SELECT s.Bankszamla, v.Adoszam, s.Szamlaszam, s.Tipus, s.Kiallitva, s.Teljesitve, s.Fizhi, s.Netto, s.Afa, s.Brutto, " +
-                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam FROM MP_Szamla s JOIN MP_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
+                                     "s.EredetiSzamlaszam, s.OnlineInvoiveId, s.EredetiTetelszam, (SELECT COUNT(*) FROM MP_Szamla m WHERE m.EredetiSzamlaszam = s.EredetiSzamlaszam AND m.Id <= s.Id) AS ModificationIndex FROM MP_Szamla s JOIN MP_Partner v ON v.Id = s.VevoId WHERE s.Id = @SzamlaId",
                              new SqlParameter("@SzamlaId", pSzamlaId));
         }
     }

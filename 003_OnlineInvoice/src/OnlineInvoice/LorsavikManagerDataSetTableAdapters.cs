@@ -7,7 +7,8 @@ namespace OnlineInvoice.LorsavikManagerDataSetTableAdapters
         public int Fill(LorsavikManagerDataSet.SzamlaFejDataTable pTable, int pSzamlaId)
         {
             return FillTable(pTable, "SELECT s.bankszla, v.adoszam AS Adoszam, s.szamlaszam AS Szamlaszam, s.kiallitva AS Kiallitva, s.teljesitve AS Teljesitve, s.fizhi AS Fizhi, " +
-                                     "s.netto AS Netto, s.afa AS Afa, s.brutto AS Brutto, s.eredetiszamlaszam AS EredetiSzamlaszam, s.OnlineInvoiveId, s.eredetitetelszam AS EredetiTetelszam " +
+                                     "s.netto AS Netto, s.afa AS Afa, s.brutto AS Brutto, s.eredetiszamlaszam AS EredetiSzamlaszam, s.OnlineInvoiveId, s.eredetitetelszam AS EredetiTetelszam, " +
+                                     "(SELECT COUNT(*) FROM sg_szamla m WHERE m.eredetiszamlaszam = s.eredetiszamlaszam AND m.id <= s.id) AS ModificationIndex " +
                                      "FROM sg_szamla s JOIN sg_partner v ON v.id = s.vevoid WHERE s.id = @SzamlaId",
                              new SqlParameter("@SzamlaId", pSzamlaId));
         }

@@ -159,6 +159,7 @@ namespace OnlineInvoice
             if (!szamlaFejRow.IsEredetiSzamlaszamNull()) frow.EredetiSzamlaszam = szamlaFejRow.EredetiSzamlaszam;
             if (!szamlaFejRow.IsOnlineInvoiveIdNull()) frow.OnlineInvoiveId = szamlaFejRow.OnlineInvoiveId;
             frow.EredetiTetelszam = szamlaFejRow.EredetiTetelszam;
+            frow.ModificationIndex = szamlaFejRow.ModificationIndex;
             invoiceXmlDataSet.SzamlaFej.AddSzamlaFejRow(frow);
 
             invoiceXmlDataSet.SzamlaSzallito.Clear();
@@ -326,6 +327,7 @@ namespace OnlineInvoice
             if (!szamlaSzallitoRow.IsEmeletNull()) srow.Emelet = szamlaSzallitoRow.Emelet;
             if (!szamlaSzallitoRow.IsAjtoNull()) srow.Ajto = szamlaSzallitoRow.Ajto;
             frow.EredetiTetelszam = szamlaFejRow.EredetiTetelszam;
+            frow.ModificationIndex = szamlaFejRow.ModificationIndex;
             invoiceXmlDataSet.SzamlaSzallito.AddSzamlaSzallitoRow(srow);
 
             invoiceXmlDataSet.SzamlaVevo.Clear();
@@ -468,6 +470,7 @@ namespace OnlineInvoice
             if (!szamlaFejRow.IsEredetiSzamlaszamNull()) frow.EredetiSzamlaszam = szamlaFejRow.EredetiSzamlaszam;
             if (!szamlaFejRow.IsOnlineInvoiveIdNull()) frow.OnlineInvoiveId = szamlaFejRow.OnlineInvoiveId;
             frow.EredetiTetelszam = szamlaFejRow.EredetiTetelszam;
+            frow.ModificationIndex = szamlaFejRow.ModificationIndex;
             invoiceXmlDataSet.SzamlaFej.AddSzamlaFejRow(frow);
 
             invoiceXmlDataSet.SzamlaSzallito.Clear();
@@ -628,6 +631,7 @@ namespace OnlineInvoice
             if (!szamlaFejRow.IsEredetiSzamlaszamNull()) frow.EredetiSzamlaszam = szamlaFejRow.EredetiSzamlaszam;
             if (!szamlaFejRow.IsOnlineInvoiveIdNull()) frow.OnlineInvoiveId = szamlaFejRow.OnlineInvoiveId;
             frow.EredetiTetelszam = szamlaFejRow.EredetiTetelszam;
+            frow.ModificationIndex = szamlaFejRow.ModificationIndex;
             invoiceXmlDataSet.SzamlaFej.AddSzamlaFejRow(frow);
 
             invoiceXmlDataSet.SzamlaSzallito.Clear();
@@ -1444,9 +1448,9 @@ namespace OnlineInvoice
                         invoiceReference.AppendChild(modifyWithMasterInvoice);
                     }
 
-                    // The modification index is always sent as 1, whichever modification this is.
+                    // The modification index counts the host's invoices that modify the same original, this one included.
                     XmlElement modificationIndex = document.CreateElement(string.Empty, "modificationIndex", string.Empty);
-                    XmlText modificationIndexValue = document.CreateTextNode("1");
+                    XmlText modificationIndexValue = document.CreateTextNode(frow.ModificationIndex.ToString());
                     modificationIndex.AppendChild(modificationIndexValue);
                     invoiceReference.AppendChild(modificationIndex);
 
