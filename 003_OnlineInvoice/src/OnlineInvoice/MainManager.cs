@@ -309,6 +309,7 @@ namespace OnlineInvoice
             frow.Arfolyam = 1M;
             if (!szamlaFejRow.IsEredetiSzamlaszamNull()) frow.EredetiSzamlaszam = szamlaFejRow.EredetiSzamlaszam;
             if (!szamlaFejRow.IsOnlineInvoiveIdNull()) frow.OnlineInvoiveId = szamlaFejRow.OnlineInvoiveId;
+            frow.ModificationIndex = szamlaFejRow.ModificationIndex;
 
             invoiceXmlDataSet.SzamlaFej.AddSzamlaFejRow(frow);
 
@@ -327,7 +328,6 @@ namespace OnlineInvoice
             if (!szamlaSzallitoRow.IsEmeletNull()) srow.Emelet = szamlaSzallitoRow.Emelet;
             if (!szamlaSzallitoRow.IsAjtoNull()) srow.Ajto = szamlaSzallitoRow.Ajto;
             frow.EredetiTetelszam = szamlaFejRow.EredetiTetelszam;
-            frow.ModificationIndex = szamlaFejRow.ModificationIndex;
             invoiceXmlDataSet.SzamlaSzallito.AddSzamlaSzallitoRow(srow);
 
             invoiceXmlDataSet.SzamlaVevo.Clear();
